@@ -1,0 +1,60 @@
+Partial Class FrmGovCheck
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtOrt As System.Windows.Forms.TextBox
+    Friend WithEvents lblOrt As System.Windows.Forms.Label
+    Friend WithEvents lblHeadOrt As System.Windows.Forms.Label
+    Friend WithEvents nudPos As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblAnzAus As System.Windows.Forms.Label
+    Friend WithEvents chkTsv As System.Windows.Forms.CheckBox
+    Friend WithEvents grpTsvAbg As System.Windows.Forms.GroupBox
+    Friend WithEvents tabDef As System.Windows.Forms.TabPage
+    Friend WithEvents grpTsvOrt As System.Windows.Forms.GroupBox
+    Friend WithEvents pnlTsvOrt As System.Windows.Forms.Panel
+    Friend WithEvents cmdEditTsvOrtN As System.Windows.Forms.Button
+    Friend WithEvents lblTsvNeuOrt As System.Windows.Forms.Label
+    Friend WithEvents lblTsOrt As System.Windows.Forms.Label
+    Friend WithEvents lblTsvFileOrt As System.Windows.Forms.Label
+    Friend WithEvents cmdEditTsvOrtO As System.Windows.Forms.Button
+    Friend WithEvents txtTsvDateiOrt As System.Windows.Forms.TextBox
+    Friend WithEvents cmdTsvLadeOrt As System.Windows.Forms.Button
+    Friend WithEvents grpTsvPos As System.Windows.Forms.GroupBox
+    Friend WithEvents pnlTsvPos As System.Windows.Forms.Panel
+    Friend WithEvents cmdEditTsvPosN As System.Windows.Forms.Button
+    Friend WithEvents lblTsvNeuPos As System.Windows.Forms.Label
+    Friend WithEvents lblTsvPos As System.Windows.Forms.Label
+    Friend WithEvents lblTsvFilePos As System.Windows.Forms.Label
+    Friend WithEvents cmdEditTsvPosO As System.Windows.Forms.Button
+    Friend WithEvents txtTsvDateiPos As System.Windows.Forms.TextBox
+    Friend WithEvents cmdTsvLadePos As System.Windows.Forms.Button
+    Friend WithEvents pnlPos As System.Windows.Forms.Panel
+    Friend WithEvents grpAbg As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdNext As System.Windows.Forms.Button
+    Friend WithEvents cmdCopy As System.Windows.Forms.Button
+    Friend WithEvents cmdBrowse As System.Windows.Forms.Button
+    Friend WithEvents pnlTsvOrtE As System.Windows.Forms.Panel
+    Friend WithEvents pnlTsvPosE As System.Windows.Forms.Panel
+    Friend WithEvents lblTsvDat As System.Windows.Forms.Label
+    Friend WithEvents cmdSave As System.Windows.Forms.Button
+    Friend WithEvents cmdOrtName As System.Windows.Forms.Button
+    Friend WithEvents cmdClipb As System.Windows.Forms.Button
+    Friend WithEvents lblHeadTsvN As System.Windows.Forms.Label
+    Friend WithEvents lstTsvN As System.Windows.Forms.ListBox
+    Friend WithEvents cmdDist As System.Windows.Forms.Button
+    Friend WithEvents pnlSaveTsvn As System.Windows.Forms.Panel
+    Friend WithEvents lblAnzAusN As System.Windows.Forms.Label
+    Friend WithEvents cmdBrowseN As System.Windows.Forms.Button
+    Friend WithEvents cmdOsm As System.Windows.Forms.Button
+    Friend WithEvents nudSaveCnt As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblSave2 As System.Windows.Forms.Label
+    Friend WithEvents lblSave1 As System.Windows.Forms.Label
+    Friend WithEvents lblAutoSave As System.Windows.Forms.Label
+    Friend WithEvents lblPosBerExpl As System.Windows.Forms.Label
+    Friend WithEvents cmdHist As System.Windows.Forms.Button
+    Friend WithEvents pnlSaveCnt As System.Windows.Forms.Panel
+    Friend WithEvents chkNextLine As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdDelLine As System.Windows.Forms.Button
+    Friend WithEvents cmdPrev As System.Windows.Forms.Button
+    Friend WithEvents chkKoordKomma As System.Windows.Forms.CheckBox
+
+End Class

@@ -1,0 +1,53 @@
+Partial Class FrmPrepMaps
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chkLinkOrt As System.Windows.Forms.CheckBox
+    Friend WithEvents txtLinkOfb As TextBox
+    Friend WithEvents lblLink As Label
+    Friend WithEvents cmdLinkTest As Button
+    Friend WithEvents chkLogMap As CheckBox
+    Friend WithEvents grpOptTsv As GroupBox
+    Friend WithEvents chkLngTsvEn As System.Windows.Forms.CheckBox
+    Friend WithEvents chkLogLaLo As CheckBox
+    Friend WithEvents lblLngGom As Label
+    Friend WithEvents txtTextGomEn As TextBox
+    Friend WithEvents lblLngOsm As Label
+    Friend WithEvents txtTextOsmEn As TextBox
+    Friend WithEvents grpShowLng As GroupBox
+    Friend WithEvents rdbLngEn As RadioButton
+    Friend WithEvents rdbLngDe As RadioButton
+    Friend WithEvents grpLngTsv As GroupBox
+    Friend WithEvents chkLngTsvDe As CheckBox
+    Friend WithEvents chkSupBase As CheckBox
+    Friend WithEvents chkVorf As CheckBox
+    Friend WithEvents chkNachk As CheckBox
+    Friend WithEvents chkOsm As CheckBox
+    Friend WithEvents chkGom As CheckBox
+    Friend WithEvents grpOptOth As GroupBox
+    Friend WithEvents chkBapm As CheckBox
+    Friend WithEvents cmdHome As Button
+    Friend WithEvents grpMmsdDatei As GroupBox
+    Friend WithEvents cmbMmsdDatei As ComboBox
+    Friend WithEvents cmdMmsdSpeicher As Button
+    Friend WithEvents cmdMmsdLade As Button
+    Friend WithEvents fileSave As SaveFileDialog
+    Friend WithEvents lblSupP As Label
+    Friend WithEvents txtSupP As TextBox
+    Friend WithEvents chkSupP As CheckBox
+    Friend WithEvents pnlDb1 As Panel
+    Friend WithEvents pnlDb2 As Panel
+    Friend WithEvents cmbDb As ComboBox
+    Friend WithEvents lblDb As Label
+    Friend WithEvents txtStbKenn As TextBox
+    Friend WithEvents lblStbKenn As Label
+    Friend WithEvents txtLinkUrl As TextBox
+    Friend WithEvents pnlStbKenn As Panel
+    Friend WithEvents lblDbSelect1 As Label
+    Friend WithEvents lblDbSelect As Label
+    Friend WithEvents lblExplDb As Label
+    Friend WithEvents txtOfbVerz As TextBox
+    Friend WithEvents lblOfbVerz As Label
+    Friend WithEvents chkLogOfb As CheckBox
+    Friend WithEvents chkAddResi As CheckBox
+    Friend WithEvents chkNr2PlacOsm As CheckBox
+End Class
