@@ -31,7 +31,7 @@ Partial Public Class FrmAddIndiTags
         If Not File.Exists(sWinMergePath) Then sWinMergePath = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFilesX86) + "\WinMerge\WinMergeU.exe"
         cmdWinMerge.Enabled = File.Exists(sWinMergePath)
         Base.GetProjectDirs(ProjectAppDir, ProjectLngDir)
-        sAppDir = sAppDir.Substring(0, sAppDir.LastIndexOf("\"))
+        sAppDir = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c)
         ' The presence of OFB.exe selects both the user subfolder and, further down, the licence
         ' file name.
         sUsrDir &= IIf(File.Exists(sAppDir + "\OFB.exe"), "\OFB", "\GedcomSerPro")

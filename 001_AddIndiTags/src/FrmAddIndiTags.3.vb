@@ -335,7 +335,7 @@ Partial Public Class FrmAddIndiTags
         ' *******************  Ged-Datei lesen   ************************************************************************
         If IsGedThere() AndAlso IsRefThere() Then ' es ist sowohl eine Quell als auch eine Referenzdatei vorhanden
             ReadGedData()
-            cmdWinMerge.Enabled = True
+            cmdWinMerge.Enabled = File.Exists(sWinMergePath)
             cmdDiffMerge.Enabled = True
         End If
 
@@ -496,6 +496,7 @@ Partial Public Class FrmAddIndiTags
                             Exit Function
                         Else
                             WriteTss("Datei konvertiert")
+                            oFiR.ReadLine() ' neue Überschriftenzeile überlesen
                         End If
                     Else
                         WriteTss(lMb(3) & " - das alte Format kann nicht verarbeitet werden.")
@@ -527,7 +528,7 @@ Partial Public Class FrmAddIndiTags
                 ' Every 50 lines the status is updated and pending window messages are processed,
                 ' so the form keeps responding during long files.
                 If nr Mod 50 = 0 Then
-                    WriteTss(lMb(33) & nr.ToString("#,##0") & " (=> " & nr.ToString("#,##0"))
+                    WriteTss(lMb(33) & nr.ToString("#,##0") & " (=> " & lAnzZei.ToString("#,##0") & ")")
                     Application.DoEvents()
                 End If
                 If sZeile.Length <> 0 Then
@@ -605,7 +606,7 @@ Partial Public Class FrmAddIndiTags
 
                 nr += 1
                 If nr Mod 50 = 0 Then
-                    WriteTss(lMb(33) & nr.ToString("#,##0") & " (=> " & nr.ToString("#,##0"))
+                    WriteTss(lMb(33) & nr.ToString("#,##0") & " (=> " & lAnzZei.ToString("#,##0") & ")")
                     Application.DoEvents()
                 End If
                 If sZeile.Length <> 0 Then
@@ -669,7 +670,7 @@ Partial Public Class FrmAddIndiTags
 
                 nr += 1
                 If nr Mod 50 = 0 Then
-                    WriteTss(lMb(33) & nr.ToString("#,##0") & " (=> " & nr.ToString("#,##0"))
+                    WriteTss(lMb(33) & nr.ToString("#,##0") & " (=> " & lAnzZei.ToString("#,##0") & ")")
                     Application.DoEvents()
                 End If
                 If sZeile.Length <> 0 Then

@@ -125,6 +125,78 @@ Partial Public Class FrmAddIndiTags
         System.IO.File.Delete(sRefFiNaS & ".tmp")
     End Function
 
+    ' Vorbereitung Referenzliste "Standard Tags"
+    ' Spalten wie von Convert2New geschrieben: 0 1INDI | 1 NAME | 2 TAG | 3 Tag.Text | 4 Tag.DATE | 5 Tag.PLAC | 6 Tag.NOTE | 7 Tag.SOUR
+    ' Ergebnis: "1 TAG Tag.Text", "2 DATE", "2 PLAC", "2 NOTE", "2 SOUR" mit "3 NOTE"; ohne TAG stehen NOTE und SOUR auf Stufe 1.
+    ' "\n" gibt in Tag.Text und Tag.NOTE eine CONT-Zeile; in Tag.SOUR trennt es Einträge, ein Eintrag mit "." davor ist NOTE
+    ' zur SOUR davor. Every row gets one entry, so duplicate ids stay unused; error rows add nothing to the record.
+    Private Sub PrepStdTagRef(ByVal sArr() As String,
+                              ByVal iAnz As Integer)
+        Dim i As Integer
+        Dim n As Integer
+        Dim iLev As Integer = 1
+        Dim iLen As Integer = sArr.Length
+        Dim sErr As String = ""
+        Dim boSour As Boolean = False
+
+        If iLen < 8 Then
+            ReDim Preserve sArr(7)
+            For i = iLen To 7
+                sArr(i) = ""
+            Next
+        End If
+        For i = 0 To 7
+            sArr(i) = sArr(i).Trim
+        Next
+        ' Ids are kept as "@I12@", written in the table with or without "@".
+        sArr(0) = "@" & sArr(0).Trim("@"c) & "@"
+        aStdTag.Add(sArr(0))
+        aStdTagZei.Add(iAnz + 1)
+        n = aStdTag.Count - 1
+        sRefS(0, n) = sArr(1)
+
+        ' NAME wie in der ged-Datei ("Vorname /Nachname/"); die Namen aus txtSupN gelten nicht als Fehler.
+        If Not sArr(1) Like "*/*/*" AndAlso Not (boSupName AndAlso sSupName.IndexOf(";" & sArr(1) & ";") > -1) Then
+            aStdTagErr.Add(CStr(iAnz + 1).PadLeft(6) & ": " & sArr(0) & "  " & sArr(1) & "  -> NAME fehlerhaft / invalid")
+            iOth(4) += 1
+        End If
+
+        If sArr(0) = "@@" OrElse sArr(0).IndexOf(" ") > -1 Then
+            sErr = "INDI Id ungültig / invalid"
+        ElseIf sArr(2) = "" Then
+            If (sArr(3) & sArr(4) & sArr(5)).Length > 0 Then sErr = "TAG fehlt / missing"
+        ElseIf sArr(2) Like "*[!A-Z0-9_]*" OrElse Not sArr(2) Like "[A-Z_]*" Then
+            sErr = "TAG " & sArr(2) & " ungültig / invalid"
+        Else
+            sRefS(1, n) = "¤1 " & sArr(2) & IIf(sArr(3) = "", "", " " & sArr(3).Replace("\n", "¤2 CONT "))
+            If sArr(4) <> "" Then sRefS(1, n) &= "¤2 DATE " & sArr(4)
+            If sArr(5) <> "" Then sRefS(1, n) &= "¤2 PLAC " & sArr(5)
+            iLev = 2
+        End If
+        If sErr <> "" Then
+            aStdTagErr.Add(CStr(iAnz + 1).PadLeft(6) & ": " & sArr(0) & "  -> " & sErr)
+            iOth(0) += 1
+            Exit Sub
+        End If
+
+        If sArr(6) <> "" Then sRefS(2, n) = "¤" & iLev & " NOTE " & sArr(6).Replace("\n", "¤" & (iLev + 1) & " CONT ")
+        For Each sSour As String In Split(sArr(7), "\n")
+            If sSour.StartsWith(".") Then
+                If boSour Then
+                    sRefS(3, n) &= "¤" & (iLev + 1) & " NOTE " & sSour.Substring(1).Trim
+                Else
+                    ' Ohne SOUR Text davor bleibt die NOTE unverwendet ("1SOUR" fehlt für ".2NOTE", "2SOUR" für ".3NOTE").
+                    aStdTagErr.Add(CStr(iAnz + 1).PadLeft(6) & ": " & sArr(0) & "  " & sSour & "  -> SOUR Text fehlt / missing")
+                    iOth(2) += 1
+                    iOth(IIf(iLev = 1, 11, 12)) += 1
+                End If
+            Else
+                boSour = (sSour <> "")
+                If boSour Then sRefS(3, n) &= "¤" & iLev & " SOUR " & sSour
+            End If
+        Next
+    End Sub
+
     ' Vorbereitung Referenzliste "StammN"
     Private Sub PrepStNRef(ByVal sArr() As String,
                            ByVal iAnz As Integer)
@@ -225,7 +297,7 @@ Partial Public Class FrmAddIndiTags
                 Else
                     ' Anything not starting with a drive letter and slash is taken as relative to
                     ' sMedPath.
-                    If Not sTxt Like "[a-z]:[/\]*" Then
+                    If Not sTxt Like "[a-zA-Z]:[/\]*" Then
                         sTxt = sMedPath & sTxt
                     End If
                     If File.Exists(sTxt) Then

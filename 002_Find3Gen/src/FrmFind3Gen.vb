@@ -84,8 +84,8 @@ Public Class FrmFind3Gen
     Private iDaI(,) As Integer = New Integer(0, 0) {}           ' Status
     Private Const biDaI As Integer = 0                          ' FGruppe
     ''' <summary>
-    ''' Row 0 means selected, 1 born in the selected place and 3 dead; the rows are set in
-    ''' PrepIndiData and SelectProband.
+    ''' Row 0 means selected, 1 born in the selected place, 2 living and 3 dead; the rows are set in
+    ''' PrepIndiData, CompleteData (2, and 3 widened by the year limits) and SelectProband.
     ''' </summary>
     Private boDaI(,) As Boolean = New Boolean(3, 0) {}
     Private Const bboDaI As Integer = 3
@@ -131,8 +131,8 @@ Public Class FrmFind3Gen
         Dim sTitelAdd As String = ""
 
         Base.GetProjectDirs(ProjectAppDir, ProjectLngDir)
-        ' Strips the exe name to leave the program folder.
-        sAppDir = sAppDir.Substring(0, sAppDir.LastIndexOf("\"))
+        ' The program folder (on Windows and under Mono).
+        sAppDir = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c)
         ' The data folder depends on whether OFB.exe sits next to the program, and the licence
         ' file choice uses the same test.
         sUsrDir &= IIf(System.IO.File.Exists(sAppDir & "\OFB.exe"), "\OFB", "\GedcomSerPro")
@@ -293,13 +293,13 @@ Public Class FrmFind3Gen
     End Sub
 
     Private Sub GedFileInit()
-        ' Lowercasing lets ".GED" match the Replace calls, so "c:\fam\tree.ged" gives
+        ' Lowercasing lets ".GED" match; only the ".ged" at the end is replaced, so "c:\fam\tree.ged" gives
         ' tree_f3g.log, tree_f3g.tsv and tree_f3g.txt in the same folder.
         sGedFile = txtGedDatei.Text.ToLower
-        sFiLog = sGedFile.Replace(".ged", "_f3g.log")
-        lblTsvFile.Text = sGedFile.Replace(".ged", "_f3g.tsv")
+        sFiLog = System.Text.RegularExpressions.Regex.Replace(sGedFile, "\.ged$", "_f3g.log")
+        lblTsvFile.Text = System.Text.RegularExpressions.Regex.Replace(sGedFile, "\.ged$", "_f3g.tsv")
         sTsvFile = lblTsvFile.Text
-        lblTxtFile.Text = sGedFile.Replace(".ged", "_f3g.txt")
+        lblTxtFile.Text = System.Text.RegularExpressions.Regex.Replace(sGedFile, "\.ged$", "_f3g.txt")
         sTxtFile = lblTxtFile.Text
 
         cmdStart.Enabled = True
@@ -434,7 +434,7 @@ Public Class FrmFind3Gen
         End If
 
         BuildGenGroup()
-        PrepOut()                   'schreibt txt + tsv-Dateien
+        PrepOut()                   'bereitet txt + tsv-Daten auf
         If boErr Then
             oFiLog.Close()
             Return
@@ -651,6 +651,75 @@ Lesezeile_verarb:
 
         CompleteData()
         prbMain.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Completes the read data: the sorted id index (aInRso, iIndi) for FindIndexOf; per person the
+    ''' ";"-joined record indices of the parents (sDaI(6), from the first FAMC family, at most 2) and
+    ''' of the grandparents (sDaI(7), each counted once, at most 4); the texts of parents (sDaI(8)) and
+    ''' partners (sDaI(9)); boDaI(2) "lebend" by the criteria of lMs(10) and boDaI(3) = gestorben.
+    ''' FAM members not found go to aErrP as "family;person".
+    ''' </summary>
+    Private Sub CompleteData()
+        Dim iB As Integer, iFa As Integer, iC As Integer, iX As Integer
+        Dim aPar As New List(Of Integer), aChi As New List(Of Integer)
+        Dim PersName = Function(i As Integer) sDaI(1, i) & ", " & sDaI(0, i)
+        Dim SplitRefs = Function(sRefs As String, c As Char) sRefs.Split(New Char() {c}, StringSplitOptions.RemoveEmptyEntries)
+
+        aInRso = CType(aInR.Clone, ArrayList)
+        aInRso.Sort()
+        ReDim iIndi(1, iRecI - 1)
+        For iB = 0 To iRecI - 1
+            iIndi(0, aInRso.BinarySearch(aInR(iB))) = iB
+        Next iB
+
+        For iFa = 0 To iRecF - 1
+            aPar.Clear()
+            aChi.Clear()
+            For iC = 0 To 1                                             ' 0: HUSB/WIFE, 1: CHIL
+                For Each sRef As String In SplitRefs(sDaF(iC, iFa), "¤"c)
+                    iB = FindIndexOf(sRef)
+                    If iB < 0 Then
+                        aErrP.Add(sDaF(2, iFa) & ";" & sRef)
+                    ElseIf iC = 1 Then
+                        aChi.Add(iB)
+                    ElseIf Not aPar.Contains(iB) Then
+                        aPar.Add(iB)
+                    End If
+                Next
+            Next iC
+            For Each iB In aPar                                         ' Partner
+                For Each iC In aPar
+                    If iC <> iB Then sDaI(9, iB) &= IIf(sDaI(9, iB) = "", "", "; ") & PersName(iC)
+                Next
+            Next
+            ' Parents come from the child's first family: a family listed in aFamC for this child
+            ' (2nd or later FAMC, e.g. adoptive) is left out, and any family after the first too.
+            iX = aFamC.IndexOf(sDaF(2, iFa))
+            For Each iB In aChi
+                If sDaI(6, iB) = "" AndAlso (iX < 0 OrElse Array.IndexOf(aFamCI(iX).ToString.Split(";"c), sDaI(5, iB)) < 0) Then
+                    sDaI(6, iB) = String.Join(";", aPar)
+                    sDaI(8, iB) = String.Join("; ", aPar.Select(PersName))
+                End If
+            Next
+        Next iFa
+
+        For iB = 0 To iRecI - 1
+            aPar.Clear()
+            For Each sRef As String In SplitRefs(sDaI(6, iB), ";"c)
+                For Each sGp As String In SplitRefs(sDaI(6, CInt(sRef)), ";"c)
+                    If Not aPar.Contains(CInt(sGp)) Then aPar.Add(CInt(sGp))     ' gemeinsamer Großelternteil nur 1x
+                Next
+            Next
+            sDaI(7, iB) = String.Join(";", aPar)
+            ' lebend: kein DEAT/BURI und BIRT/CHR ab sPersYrP, ohne Geburtsdatum ein Elternteil ab sPersYrE
+            If sDaI(2, iB) <> sDat0 Then
+                boDaI(2, iB) = Not boDaI(3, iB) AndAlso sDaI(2, iB) >= sPersYrP
+            Else
+                boDaI(2, iB) = Not boDaI(3, iB) AndAlso SplitRefs(sDaI(6, iB), ";"c).Any(Function(sRef) sDaI(2, CInt(sRef)) >= sPersYrE)
+            End If
+            boDaI(3, iB) = Not boDaI(2, iB)
+        Next iB
     End Sub
 
     ''' <summary>
@@ -959,7 +1028,7 @@ Lesezeile_verarb:
 
         ' Prüfung des Kriterienabgleichs
         For iB = 0 To iRecI - 1
-            ' Selected means born in the place and having no DEAT or BURI.
+            ' Selected means born in the place and living (boDaI(3) from CompleteData holds the lMs(10) criteria).
             boDaI(0, iB) = boDaI(1, iB) AndAlso Not boDaI(3, iB)     ' Plac + lebend
             If boDaI(0, iB) Then iFnd += 1
         Next iB
@@ -1037,6 +1106,29 @@ Lesezeile_verarb:
 
     End Sub
 
+    ''' <summary>
+    ''' Fills sOut for PrtOut with exactly the persons of groups 1 to 7, iOut rows: 0 xref, 1 given
+    ''' name, 2 surname, 3 birth date yyyy.mm.dd ("" if unknown), 4 birth place, 5 group code,
+    ''' 6 parents, 7 partners.
+    ''' </summary>
+    Private Sub PrepOut()
+        ReDim sOut(7, SumGenGrp(1, 7) - 1)
+        iOut = 0
+        For iB As Integer = 0 To iRecI - 1
+            If iDaI(0, iB) > 0 Then
+                sOut(0, iOut) = sDaI(5, iB)
+                sOut(1, iOut) = sDaI(0, iB)
+                sOut(2, iOut) = sDaI(1, iB)
+                sOut(3, iOut) = IIf(sDaI(2, iB) = sDat0, "", sDaI(2, iB))
+                sOut(4, iOut) = sDaI(3, iB)
+                sOut(5, iOut) = iDaI(0, iB).ToString
+                sOut(6, iOut) = sDaI(8, iB)
+                sOut(7, iOut) = sDaI(9, iB)
+                iOut += 1
+            End If
+        Next iB
+    End Sub
+
     Private Sub PrtOut()
         Dim boNotok As Boolean                  'FileAccess in Fehlerfall wiederholen
         Dim sTxt As String
@@ -1109,7 +1201,7 @@ Lesezeile_verarb:
                 Base.SortString_3Z(sOut, 0, iOut - 1, 2, 1, 3)        'Gen, Name, geb-DAt (tsv Sortierung)
                 sTxt = "IndiId" & vbTab & "Name" & vbTab & "Geb-Dat" & vbTab & "Geb-Ort" & vbTab & "Gruppe" & vbTab & "Eltern" & vbTab & "Partner"
                 oFiW.WriteLine(sTxt)
-                For iL = 0 To iOut
+                For iL = 0 To iOut - 1
                     sTxt = sOut(0, iL).Trim(CChar("@")) & vbTab & sOut(2, iL) & ", " & sOut(1, iL) & vbTab & FormDatum(sOut(3, iL)) & vbTab & sOut(4, iL) & vbTab & sGenGrpTsv(CInt(sOut(5, iL))) & vbTab & sOut(6, iL) & vbTab & sOut(7, iL)
                     oFiW.WriteLine(sTxt)
                 Next iL
@@ -1314,7 +1406,7 @@ Lesezeile_verarb:
             lMs(14) = "**** Summe Generation "
             lMs(15) = "FAM %1: Person %2 nicht gefunden"
             lMs(16) = " Einträge in Liste"
-            lMs(17) = "%nFolgende Personen nicht gefunden"
+            lMs(17) = vbCrLf & "Folgende Personen nicht gefunden"
             lMs(18) = "Personen in Liste: "
             lMs(19) = " Erstellung abgeschlossen"
             lMs(20) = ""

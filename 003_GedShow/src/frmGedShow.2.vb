@@ -67,8 +67,6 @@ Partial Public Class frmGedShow
     Private ReadOnly cColBiO() As System.Drawing.Color = {System.Drawing.Color.White, System.Drawing.Color.White, System.Drawing.Color.White, System.Drawing.Color.White}
     Private boAuto As Boolean = False
 
-    Public Property Color As System.Drawing.Color
-
     Public Shared Base As New OFB_Base.OFB_Base
     ''' <summary>
     ''' Shared members hold one copy for every instance of this form.

@@ -11,7 +11,7 @@ Partial Public Class frmGedShow
         Dim iRet As Integer
 
         Base.GetProjectDirs(ProjectAppDir, ProjectLngDir)
-        sAppDir = sAppDir.Substring(0, sAppDir.LastIndexOf("\"))
+        sAppDir = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c)
 
         sArgs = Base.GetCommandLineArgs()
         For i = 0 To sArgs.Length - 1

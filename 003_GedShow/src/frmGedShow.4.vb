@@ -88,7 +88,7 @@ Partial Public Class frmGedShow
     pnlButton.Enabled = pnlMain3.Enabled
     ' CInt rounds a fractional font size to a whole number.
     iFontSize = CInt(lstRec.Font.Size)
-    iWidthRec = 400
+    iWidthRec = 500
     iWidthUse = 400
     ' The working arrays are copies, so later edits do not alter cColBO or cColFO. Color is a
     ' structure, so the values themselves are copied.
@@ -327,7 +327,7 @@ Partial Public Class frmGedShow
   Private Sub cmdHead_Click(sender As Object, e As EventArgs) Handles cmdHead.Click
 
     ' With no header loaded, nothing is shown.
-    If sHead.Length = 0 Then
+    If sHead = "" Then
       Exit Sub
     End If
 

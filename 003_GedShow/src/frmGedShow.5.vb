@@ -355,7 +355,7 @@ Partial Public Class frmGedShow
         Dim sTyp As String = (New String() {"INDI", "FAM", "NOTE/SNOTE", "SOUR", "OBJE", "_LOC", "REPO"})("IFNSOLR".IndexOf(cListed))
         ' The whole path is lowercased, then ".ged" is replaced. For example, "c:\data\tree.ged"
         ' listed as _LOC becomes "c:\data\tree_show_loc.txt".
-        Dim sDstX As String = txtGedDatei.Text.ToLower.Replace(".ged", "_show_" & sTyp.ToLower.Trim("_"c) & ".txt")
+        Dim sDstX As String = txtGedDatei.Text.ToLower.Replace(".ged", "_show_" & sTyp.Split("/"c)(0).ToLower.Trim("_"c) & ".txt")
         ' Written with the encoding chosen in Start from CheckAndConvert2Utf8N.
         Dim sw As StreamWriter = Base.FileOpen4Write(sDstX, boUtf8)
         sw.WriteLine(lMs(52) & Now()) 'erstellt am / mit 

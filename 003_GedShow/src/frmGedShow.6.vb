@@ -362,6 +362,7 @@ Partial Public Class frmGedShow
         sLine = oFiR.ReadLine
         Do While sLine IsNot Nothing
             iCntRec(0) += 1
+            sLine = sLine.TrimStart
 
             If sLine.StartsWith("0") Then
                 sRecId = Base.GetIdNo0(sLine)

@@ -655,9 +655,9 @@ Partial Public Class frmGedShow
 
         'Reset FamTag-Array
         Dim i, j As Integer
-        For i = 0 To 2
+        For i = 0 To 3
             For j = 0 To 3
-                ' Every one of the 3 x 4 tag entries is reset to the same marker value.
+                ' Every one of the 4 x 4 tag entries is reset to the same marker value.
                 sTagTB(i, j) = "€@€"
             Next j
         Next i

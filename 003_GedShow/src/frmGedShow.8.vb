@@ -11,6 +11,7 @@ Partial Public Class frmGedShow
         ' Liefert Text der Namen und Daten
         Dim i As Integer = 1
         GetNameTime = ""
+        sName = ""
         Dim iZll As Byte = 0
         Dim sNameTimeDeat() As String = {"", ""} ' [0]=birth; [1]=deat;
         Dim boOK1 As Boolean = True
@@ -22,7 +23,7 @@ Partial Public Class frmGedShow
             Do Until i > aBuff.Count - 1 OrElse iZll >= 3
                 If aBuff.Item(i).ToString.StartsWith("1 NAME ") Then
                     If boOK1 Then
-                        ' sName is only overwritten when a NAME line exists.
+                        ' sName stays "" when the record has no NAME line.
                         sName = aBuff.Item(i).ToString.Substring(7)
                         GetNameTime = GetNameTime & sName & " "
                         iZll += 1
@@ -170,8 +171,9 @@ Partial Public Class frmGedShow
                         If GetIFNSOLR_Id.IndexOf(sId) < 0 Then
                             GetIFNSOLR_Id &= "¤" & sId
                         End If
-                        ' Every hit is stored, duplicates included, so sIdRef1 must have room for
-                        ' all of them. Only the returned "¤" list is deduplicated.
+                        ' Every hit is stored, duplicates included; sIdRef1 grows when it is full.
+                        ' Only the returned "¤" list is deduplicated.
+                        If iAnzIdRef1 > sIdRef1.GetUpperBound(0) Then ReDim Preserve sIdRef1(2 * iAnzIdRef1)
                         sIdRef1(iAnzIdRef1) = sId
                         iAnzIdRef1 += 1
                     End If
@@ -187,12 +189,13 @@ Partial Public Class frmGedShow
         Dim sBuff, sBuff0 As String
         Dim i, j As Integer
 
-        ' At least one collected ID is needed, or iA.Item(0) fails.
+        ' Without any collected ID the table stays empty.
         j = iAnzIdRef1 - 1
         WriteTss(lMs(61)) 'Sorting Ref-Id's
         ' Lets the status text repaint before the sort blocks the form.
         Application.DoEvents()
         ReDim Preserve sIdRef1(j)
+        If j < 0 Then Exit Sub
         iA.Clear()
         iA.AddRange(sIdRef1)
         iA.Sort()

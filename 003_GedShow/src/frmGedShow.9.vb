@@ -1,8 +1,6 @@
 Partial Public Class frmGedShow
     Inherits System.Windows.Forms.Form
 
-    Public Property Color As System.Drawing.Color
-
     ''' <summary>
     ''' Sets every caption, tooltip and message of this window, and some of frmProbSuch and
     ''' frmGoToId, to German when boDe is True and to English otherwise. SetToolTip replaces the

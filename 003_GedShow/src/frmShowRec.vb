@@ -131,7 +131,7 @@ Public Class frmShowRec
                 Select Case zType
                     Case frmGedShow.sTagTB(0, 0), frmGedShow.sTagTB(0, 1), frmGedShow.sTagTB(0, 2), frmGedShow.sTagTB(0, 3)
                         aColS.Add(13)
-                    Case frmGedShow.sTagTB(1, 0), frmGedShow.sTagTB(1, 1), frmGedShow.sTagTB(0, 2), frmGedShow.sTagTB(1, 3)
+                    Case frmGedShow.sTagTB(1, 0), frmGedShow.sTagTB(1, 1), frmGedShow.sTagTB(1, 2), frmGedShow.sTagTB(1, 3)
                         aColS.Add(14)
                     Case frmGedShow.sTagTB(2, 0), frmGedShow.sTagTB(2, 1), frmGedShow.sTagTB(2, 2), frmGedShow.sTagTB(2, 3)
                         aColS.Add(15)
@@ -198,7 +198,7 @@ Public Class frmShowRec
                 Select Case zType
                     Case frmGedShow.sTagTB(0, 0), frmGedShow.sTagTB(0, 1), frmGedShow.sTagTB(0, 2), frmGedShow.sTagTB(0, 3)
                         aColB.Add(7)
-                    Case frmGedShow.sTagTB(1, 0), frmGedShow.sTagTB(1, 1), frmGedShow.sTagTB(0, 2), frmGedShow.sTagTB(1, 3)
+                    Case frmGedShow.sTagTB(1, 0), frmGedShow.sTagTB(1, 1), frmGedShow.sTagTB(1, 2), frmGedShow.sTagTB(1, 3)
                         aColB.Add(8)
                     Case frmGedShow.sTagTB(2, 0), frmGedShow.sTagTB(2, 1), frmGedShow.sTagTB(2, 2), frmGedShow.sTagTB(2, 3)
                         aColB.Add(9)

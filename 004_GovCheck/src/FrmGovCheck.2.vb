@@ -8,8 +8,8 @@ Partial Public Class FrmGovCheck
         sGedFile = ""
 
         Base.GetProjectDirs(ProjectAppDir, ProjectLngDir)
-        ' Drops the last folder, for example "C:\Prog\GovCheck" becomes "C:\Prog".
-        sAppDir = sAppDir.Substring(0, sAppDir.LastIndexOf("\"))
+        ' The program folder without the exe name, for example "C:\Prog\GovCheck" (also under Mono).
+        sAppDir = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c)
         ' Whether OFB.exe sits in the parent folder selects the user subfolder here and the
         ' license file below.
         sUsrDir &= IIf(File.Exists(sAppDir & "\OFB.exe"), "\OFB", "\GedcomSerPro")
@@ -135,9 +135,10 @@ Partial Public Class FrmGovCheck
         sTsvFileN = sTsvFileO.Replace(".tsv", "_new.tsv")
         Select Case bTyp
             Case 2 : lblTsvFileAbg.Text = sTsvFileN
-            Case 3 : lblTsvFilePos.Text = sTsvFileN
-            ' Without the file option, place mode writes to a fixed file name in the folder of the
-            ' place file.
+            ' Without the file option, position and place mode write to a fixed file name in the
+            ' folder of their tsv file.
+            Case 3 : If chkTsv.Checked = False Then sTsvFileN = GetTsvPath(txtTsvDateiPos.Text) & "GovCheck-Pos_new.tsv"
+                lblTsvFilePos.Text = sTsvFileN
             Case 4 : If chkTsv.Checked = False Then sTsvFileN = GetTsvPath(txtTsvDateiOrt.Text) & "GovCheck-Ort_new.tsv"
                 lblTsvFileOrt.Text = sTsvFileN
         End Select

@@ -195,7 +195,7 @@ Partial Public Class FrmGovCheck
                 If Not boErr Then
                     cmdNext.Enabled = False
                     cmdPrev.Enabled = False
-                    cmdSave.Enabled = True
+                    cmdSave.Enabled = bTyp > 2
                     Select Case bTyp
                         Case 1
                             TabMain.SelectTab(1)

@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports System.Environment
 
 Public Class FrmMapStart
@@ -55,7 +55,7 @@ Public Class FrmMapStart
     Dim iSpecBut(iMaxSpecPgm) As Integer
     Dim iButMax As Integer
     Dim sStartProgFile As String
-    ReadOnly sTempFolderPath As Object = Environment.GetEnvironmentVariable("TEMP")
+    ReadOnly sTempFolderPath As Object = Path.GetTempPath().TrimEnd("\"c, "/"c)
     Public Shared sDownFolder As String
     Dim sIniFile As String
     Dim sMapLng() As String = {"map-de.lng"}
@@ -103,7 +103,7 @@ Public Class FrmMapStart
         Base.GetProjectDirs(ProjectAppDir, ProjectLngDir)            ' ==> "...\GedMapPro"                    (if DevEnv)
         ' This strips the exe name to leave its folder. For example, "C:\Prog\MapStart.exe"
         ' becomes "C:\Prog".
-        sAppDir = sAppDir.Substring(0, sAppDir.LastIndexOf("\"))
+        sAppDir = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c)
         ' The suffix must be added before DefineDirs_Lng, which derives the ini and language
         ' folders from it.
         sUsrDir = sUsrDir + "\GedMapPro"
@@ -118,7 +118,8 @@ Public Class FrmMapStart
 
         ' Base-Setting einlesen
         Base.GetBaseSettingMap(sMapIniDir, sAppDir, SetFrm.txtGedTextEdit.Text,
-                          SetFrm.txtLogTextEdit.Text, SetFrm.txtBaseFolder.Text, 0, SetFrm.txtUname.Text)
+                          SetFrm.txtLogTextEdit.Text, SetFrm.txtBaseFolder.Text, SetFrm.nudDefFiles.Value, SetFrm.txtUname.Text)
+        sBaseSetOld = SetFrm.PrepSettings()
         sTxt = SetFrm.txtUname.Text
         ' When no user name is set, the text from lMl(11) is appended instead.
         Me.Text &= "  -  " & IIf(sTxt = "", lMl(11), sTxt)
@@ -138,7 +139,7 @@ Public Class FrmMapStart
         Me.ToolTip1.SetToolTip(Me.cmdInfo, Base.InsDat(lMl(10), sAppDir, sMapIniDir, "", "") + sLicInfo)
 
 
-        ' If TEMP is not set or does not exist, the setup is downloaded to the root of C:.
+        ' If the temp folder does not exist, the setup is downloaded to the root of C:.
         If System.IO.Directory.Exists(sTempFolderPath) Then
             sDownFolder = sTempFolderPath
         Else
@@ -263,7 +264,7 @@ Public Class FrmMapStart
                                 sSpecName = sTmpAry(2).Split(",")
                                 sSpecName(0) = sSpecName(0).Trim(Chr(34))          ' = """
                                 ' A bare file name is resolved against the program folder.
-                                If Path.GetDirectoryName(sSpecName(0)).Length = 0 Then sSpecName(0) = sAppDir + "\" + sSpecName(0)
+                                If sSpecName(0) <> "" AndAlso Path.GetDirectoryName(sSpecName(0)) = "" Then sSpecName(0) = sAppDir + "\" + sSpecName(0)
                                 If IO.File.Exists(sSpecName(0)) Then
                                     iButMax = Math.Max(iButMax, iTmpVal)
                                     iCnt = iTmpVal - 1
@@ -726,10 +727,8 @@ Public Class FrmMapStart
                 ' message.
                 Case "butProfil", "butColFont"
                 Case "cmdSetSave" : SetFrm.ToolTip1.SetToolTip(SetFrm.cmdSaveSetting, s2)
-                ' Either key sets the same text on both buttons. Whichever of the two comes later
-                ' in the file wins for both.
-                Case "cmdTextEditNew", "cmdLogFileNew" : SetFrm.ToolTip1.SetToolTip(SetFrm.cmdGedTextEditNeu, s2)
-                    SetFrm.ToolTip1.SetToolTip(SetFrm.cmdLogTextEditNeu, s2)
+                Case "cmdTextEditNew" : SetFrm.ToolTip1.SetToolTip(SetFrm.cmdGedTextEditNeu, s2)
+                Case "cmdLogFileNew" : SetFrm.ToolTip1.SetToolTip(SetFrm.cmdLogTextEditNeu, s2)
                 Case "lblBaseFolder" : SetFrm.ToolTip1.SetToolTip(SetFrm.lblBaseFolder, s2)
                 Case "cmdBaseFolderNew" : SetFrm.ToolTip1.SetToolTip(SetFrm.cmdBaseFolderNeu, s2)
                 Case "nudDefFiles" : SetFrm.ToolTip1.SetToolTip(SetFrm.nudDefFiles, s2)

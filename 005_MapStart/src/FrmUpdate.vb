@@ -91,7 +91,7 @@ Public Class FrmUpdate
                 CompareVersions()
 
                 FrmMapStart.sLastUpdate = FrmMapStart.Base.Date2YYYYMMDD(Today())
-                FrmMapStart.sCheckUpdate = FrmMapStart.Base.Date2YYYYMMDD(DateAdd(DateInterval.Day, CDbl(7 * FrmMapStart.iAddUpdate), Today))
+                FrmMapStart.sCheckUpdate = FrmMapStart.Base.Date2YYYYMMDD(DateAdd(DateInterval.Day, CDbl(FrmMapStart.iAddUpdate), Today))
 
                 FrmMapStart.PutIniFile()
 

@@ -14,6 +14,7 @@ Public Class frmSetting
             Dim sSetData As String = PrepSettings()
             conSettings.WriteLine(sSetData)
             conSettings.Close()
+            FrmMapStart.sBaseSetOld = sSetData
             tssLabel.Text = FrmMapStart.Base.InsDat(FrmMapStart.lMs(23), "MapSetting.ini", "", "", "")
         Catch ex As Exception
             MessageBox.Show(FrmMapStart.Base.InsDat(FrmMapStart.lMb(6), "cmdSaveSetting_Click", "New Streamwriter", "", "") & ex.Message & FrmMapStart.lMb(8), FrmMapStart.lMb(2), MessageBoxButtons.OK, MessageBoxIcon.Hand)

@@ -149,8 +149,8 @@ Public Class FrmModPlac
         cmdWinMerge.Enabled = File.Exists(sWinMergePath)
 
         Base.GetProjectDirs(ProjectAppDir, ProjectLngDir)
-        ' Strips the exe name to leave its folder.
-        sAppDir = sAppDir.Substring(0, sAppDir.LastIndexOf("\"))
+        ' The program folder, without a trailing separator.
+        sAppDir = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c)
         sUsrDir &= "\GedMapPro"
 
         Call Base.DefineDirs_Lng(sAppDir, sUsrDir, ProjectAppDir, ProjectLngDir, sIniDir, sLngDir, boIniUsrDir, sMapLng, "m"c)
@@ -278,10 +278,12 @@ Public Class FrmModPlac
         Call TransIniData("¤¤¤¤¤¤¤¤¤")
         lblGedFileNew.Text = ""
 
-        ' Pink marks a field as not ready; IsReady4Start reads these colours.
+        ' Pink marks a field as not ready; IsReady4Start reads these colours. txtSupP follows the
+        ' suppression boxes as their handlers set it, so a fresh form can start.
         txtGedDatei.BackColor = Color.Pink
         txtRefDateiP.BackColor = Color.Pink
-        txtSupP.BackColor = Color.Pink
+        chkSupP.Enabled = chkPlacMisP.Checked
+        Call ChkSupP_CheckedChanged(chkSupP, EventArgs.Empty)
 
     End Sub
 
@@ -600,7 +602,7 @@ Public Class FrmModPlac
         Call InitReadGed()
         If IsGedThere() AndAlso IsRefThere() Then
             Call ReadGedData()
-            cmdWinMerge.Enabled = True
+            cmdWinMerge.Enabled = File.Exists(sWinMergePath)
             cmdDiffMerge.Enabled = True
             cmdEditLog.Enabled = True
             cmdEditCsv.Enabled = True
@@ -1077,11 +1079,11 @@ Public Class FrmModPlac
                 If iModO(3) > 0 Then
                     oFiLog.WriteLine(iModO(3).ToString("#,##0").PadLeft(7) &
                         CStr(CType(New String() {" DATE ", " DATE "}, String())(iCntA) &
-                        CType(New String() {"geändert", " modified"}, String())(iCntA)))
+                        CType(New String() {"geändert", "modified"}, String())(iCntA)))
                 End If
             End If
 
-            oFiLog.WriteLine(vbCrLf & CType(New String() {"Listeneinträge:", "List entries"}, String())(iCntA))
+            oFiLog.WriteLine(vbCrLf & CType(New String() {"Listeneinträge:", "List entries:"}, String())(iCntA))
             If iOth(0) > 0 Then
                 ' The first number counts distinct texts; the number in brackets counts
                 ' occurrences.
@@ -1271,6 +1273,8 @@ Public Class FrmModPlac
         Dim sTag As String
         Dim iPos As Integer
         Dim sBuP As String = ""
+        Dim sOld As String = ""
+        Dim sRest As String = ""
 
         sBuG = sBuf
 
@@ -1320,6 +1324,13 @@ Public Class FrmModPlac
                 ' The lookup uses the trimmed text; the output line becomes "¤2 PLAC " plus the
                 ' returned value.
                 sPlac = ModPlac(sPlac.Trim, sPers, sTag)
+                ' Existing _GOV and MAP lines give way to the inserted ones, so none is written twice.
+                For Each sSub As String In {"¤3 _GOV", "¤3 MAP"}
+                    If sPlac.Contains(sSub) Then
+                        Call SplitRecX(sRec, sOld, sRest, sTxt, sSub)
+                        sTxt = sRec & sRest
+                    End If
+                Next
                 sBuP &= sRemain.Substring(0, 8) & sPlac & sTxt
 
             Else
@@ -1344,7 +1355,7 @@ Public Class FrmModPlac
         Dim iPos As Integer = sBuf.IndexOf("1 BIRT")
         GetBirtDate = ""
         If iPos > -1 Then
-            Dim sTxt As String = sBuf.Substring(iPos + 7)
+            Dim sTxt As String = Mid(sBuf, iPos + 8)
             iPos = sTxt.IndexOf("¤1")
             Dim sTx3 As String
             If iPos > -1 Then
@@ -1402,16 +1413,16 @@ Public Class FrmModPlac
                 iPos = sTxt.IndexOf("¤")
                 If iPos > -1 Then
                     sTxt = sTxt.Substring(0, iPos)
-                    GetHusbWife &= "H " & sTxt
                 End If
+                GetHusbWife &= "H " & sTxt
             End If
             If iWife > -1 Then
                 sTxt = sBuf.Substring(iWife + 7)
                 iPos = sTxt.IndexOf("¤")
                 If iPos > -1 Then
                     sTxt = sTxt.Substring(0, iPos)
-                    GetHusbWife &= IIf(GetHusbWife.Length > 0, ", ", "") & "W " & sTxt
                 End If
+                GetHusbWife &= IIf(GetHusbWife.Length > 0, ", ", "") & "W " & sTxt
             End If
         End If
 

@@ -26,9 +26,7 @@ Partial Public Class FrmPrepMaps
         'Initialisierung PramPrepMaps
         'Set Dirs
         Call GetProjectDirs(ProjectAppDir, ProjectLngDir)
-        ' sAppDir must contain a backslash here. Otherwise LastIndexOf returns -1 and Substring
-        ' throws.
-        sAppDir = sAppDir.Substring(0, sAppDir.LastIndexOf("\"))
+        sAppDir = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c)
         sUsrDir &= "\GedMapPro"
         Call DefineDirs_Lng(sAppDir, sUsrDir, ProjectAppDir, ProjectLngDir, sIniDir, sLngDir, boIniUsrDir, sMapLng, "m"c)
         sIniFile = sIniDir & sIniFiNa
@@ -39,8 +37,8 @@ Partial Public Class FrmPrepMaps
         'Get Arguments
         For Each s As String In GetCommandLineArgs()
             ' The trailing quote is accepted because a quoted path can keep its closing quote in
-            ' the argument.
-            If s.ToLower.EndsWith(".mmsd""") OrElse s.ToLower.EndsWith(".mmsd") Then
+            ' the argument. A .ged file is taken up below the .mmsd handling.
+            If s.ToLower.EndsWith(".mmsd""") OrElse s.ToLower.EndsWith(".mmsd") OrElse s.ToLower.EndsWith(".ged""") OrElse s.ToLower.EndsWith(".ged") Then
                 sFileDat = s.Trim(""""c)
             ElseIf s.EndsWith("\""") Then
                 sFileAppDir = s.Trim(" "c).Trim(""""c).Trim("\"c)

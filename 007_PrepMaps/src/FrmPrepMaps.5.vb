@@ -39,7 +39,7 @@ Partial Public Class FrmPrepMaps
                 iCnt = iCnt + 1
                 If iCnt Mod 50 = 0 Then
                     ' The status line is refreshed every 50 lines to keep the form responsive.
-                    WriteTss(lMb(bsDaI) & iCnt.ToString("#,##0") & " (=> " & iCnt.ToString("#,##0") & ")")
+                    WriteTss(lMb(bsDaI) & iCnt.ToString("#,##0") & " (=> " & sNr2Plac.GetUpperBound(1).ToString("#,##0") & ")")
                     Application.DoEvents()
                 End If
                 If sTx <> "" Then
@@ -82,6 +82,7 @@ Mark_End:
         ReadGedData()
         If aMap.Count = 0 Then
             MessageBox.Show(lMs(37), lMb(0), MessageBoxButtons.OK, MessageBoxIcon.Information)
+            oFiLog.Close()
             Return
         End If
         Err2Log()
@@ -134,7 +135,7 @@ Mark_End:
                 SelectPerson_VfNk()
                 Prep_iFndI()
                 oFiLog.WriteLine(vbCrLf & IIf(boVorf, lMs(17), lMs(18)) & iAnzSel & lMs(19))
-                If iFnd = 0 Then
+                If iAnzSel = 0 Then
                     oFiLog.Close()
                     Return
                 End If
@@ -440,6 +441,54 @@ Mark_End:
     End Function
 
     ''' <summary>
+    ''' Builds the sorted reference index for FindIndexOf and links the families: the parents'
+    ''' record indexes go to sDaI(19, child), the children's to sDaI(20, parent), ";"-separated.
+    ''' Family members without an INDI record are listed in aErrP as "fam;indi".
+    ''' </summary>
+    Private Sub CompleteData()
+        Dim sKey() As String = CType(aInR.ToArray(GetType(String)), String())
+        Dim iIdx(sKey.Length - 1) As Integer
+        Dim i, j, k As Integer
+        For i = 0 To sKey.Length - 1
+            iIdx(i) = i
+        Next
+        ' Sorted with the comparer that ArrayList.BinarySearch uses.
+        Array.Sort(sKey, iIdx, Comparer.Default)
+        aInRso.Clear()
+        aInRso.AddRange(sKey)
+        ReDim iIndi(1, Max(0, sKey.Length - 1))
+        For i = 0 To sKey.Length - 1
+            iIndi(0, i) = iIdx(i)
+        Next
+
+        Dim aPar As New List(Of Integer)
+        Dim aChi As New List(Of Integer)
+        For i = 0 To iRecF - 1
+            aPar.Clear()
+            aChi.Clear()
+            For j = 0 To 1
+                For Each sRef As String In sDaF(j, i).Split("¤"c)
+                    If sRef = "" Then Continue For
+                    k = FindIndexOf(sRef)
+                    If k < 0 Then
+                        aErrP.Add(aFaR(i) & ";" & sRef)
+                    ElseIf j = 0 Then
+                        aPar.Add(k)
+                    Else
+                        aChi.Add(k)
+                    End If
+                Next
+            Next
+            For Each c As Integer In aChi
+                For Each p As Integer In aPar
+                    sDaI(19, c) &= IIf(sDaI(19, c) = "", "", ";") & p
+                    sDaI(20, p) &= IIf(sDaI(20, p) = "", "", ";") & c
+                Next
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Adds to iCnt and the record counters without resetting them, so the caller must zero them
     ''' first.
     ''' </summary>
@@ -490,7 +539,7 @@ Mark_End:
         ' Sized from the pre-scan count. a_Plac and the columns of s_PlacDat share the index ir.
         ReDim s_PlacDat(1, iRecL - 1)
         a_Plac.Clear()
-        oFiR = New System.IO.StreamReader(sGedFile, Encoding.Default)
+        oFiR = Base.FileOpen4Read(sGedFile, boUtf8)
         sTxt = oFiR.ReadLine
         iCnt += 1
         While sTxt IsNot Nothing
@@ -543,7 +592,7 @@ Mark_End:
         Dim ir As Integer = 0
         ReDim s_PlacDat(1, iRecP - 1)
         a_Plac.Clear()
-        oFiR = New System.IO.StreamReader(sGedFile, Encoding.Default)
+        oFiR = Base.FileOpen4Read(sGedFile, boUtf8)
         sTxt = oFiR.ReadLine
         iCnt += 1
         While sTxt IsNot Nothing
@@ -592,7 +641,7 @@ Mark_End:
         Dim ir As Integer = 0
         ReDim s_PlacDat(1, iRecPD - 1)
         a_Plac.Clear()
-        oFiR = New System.IO.StreamReader(sGedFile, Encoding.Default)
+        oFiR = Base.FileOpen4Read(sGedFile, boUtf8)
         sTxt = oFiR.ReadLine
         iCnt += 1
         While sTxt IsNot Nothing

@@ -352,8 +352,9 @@ Partial Public Class FrmPrepMaps
         ' actually used.
         ReDim Preserve sOut(8, iOut)
         For iy = 0 To aResiP.Count - 1
-            ' in case node entry is already present don't fill it in a second time
-            If aPlacOut.IndexOf(aResiP(iy)) < 0 Then
+            ' in case node entry is already present don't fill it in a second time; a place with a
+            ' GOV id but without coordinates ("¤gov") cannot be placed on the map
+            If aPlacOut.IndexOf(aResiP(iy)) < 0 AndAlso Not aResiMG(iy).ToString().StartsWith("¤") Then
                 ix += 1
                 For c = 0 To 8
                     sOut(c, ix) = ""

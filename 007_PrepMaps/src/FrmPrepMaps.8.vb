@@ -350,8 +350,8 @@ Partial Public Class FrmPrepMaps
             Next
             If boNr2Plac AndAlso iOG = 0 AndAlso bDbTyp = 5 Then
                 ' A row whose column 1 has no match in aNr2Plac gets no extra columns and ends up
-                ' shorter than the title row.
-                j = aNr2Plac.IndexOf(sOut(1, i))
+                ' shorter than the title row. The place is normalised like the keys (ReadRefFile).
+                j = aNr2Plac.IndexOf(sOut(1, i).Replace(", ", ",").Replace("  ", " "))
                 If j > -1 Then
                     sTsv += vbTab & sNr2Plac(0, j) & vbTab & sNr2Plac(1, j)
                 End If

@@ -1551,4 +1551,68 @@ Namespace net.genealogy.gov
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
     Public Delegate Sub getObjectByExternalIdCompletedEventHandler(ByVal sender As Object, ByVal e As getObjectByExternalIdCompletedEventArgs)
     
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub getParentObjectWithTypeAtDateCompletedEventHandler(ByVal sender As Object, ByVal e As getParentObjectWithTypeAtDateCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub getObjectCompletedEventHandler(ByVal sender As Object, ByVal e As getObjectCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub searchByBoundingBoxCompletedEventHandler(ByVal sender As Object, ByVal e As searchByBoundingBoxCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub searchDescendantsByNameCompletedEventHandler(ByVal sender As Object, ByVal e As searchDescendantsByNameCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub getTypeDescriptionCompletedEventHandler(ByVal sender As Object, ByVal e As getTypeDescriptionCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub searchDescendantsByTypeCompletedEventHandler(ByVal sender As Object, ByVal e As searchDescendantsByTypeCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub searchByNameAndTypeCompletedEventHandler(ByVal sender As Object, ByVal e As searchByNameAndTypeCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub searchDescendantsByTypeAtDateCompletedEventHandler(ByVal sender As Object, ByVal e As searchDescendantsByTypeAtDateCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub lookupObjectCompletedEventHandler(ByVal sender As Object, ByVal e As lookupObjectCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub listTopLevelObjectsCompletedEventHandler(ByVal sender As Object, ByVal e As listTopLevelObjectsCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub searchByNameCompletedEventHandler(ByVal sender As Object, ByVal e As searchByNameCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub searchRelatedByNameCompletedEventHandler(ByVal sender As Object, ByVal e As searchRelatedByNameCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub getSourceCompletedEventHandler(ByVal sender As Object, ByVal e As getSourceCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub getPositionsCompletedEventHandler(ByVal sender As Object, ByVal e As getPositionsCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub getRecordsForObjectCompletedEventHandler(ByVal sender As Object, ByVal e As getRecordsForObjectCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.3190.0")>  _
+    Public Delegate Sub searchDescendantsByNameLanguageCompletedEventHandler(ByVal sender As Object, ByVal e As searchDescendantsByNameLanguageCompletedEventArgs)
+    
 End Namespace

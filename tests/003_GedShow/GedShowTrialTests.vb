@@ -1,0 +1,54 @@
+Imports System.IO
+Imports Xunit
+
+' GedShow's trial counter in its own process: the program ends (VB End) after the last of its 20 trial starts.
+<Collection("GedShow")>
+Public Class GedShowTrialTests
+
+    ''' <summary>Starts GedShow.exe as a child with its own HOME, answers the trial message with a mouse click on OK and
+    ''' returns the process and the first window of the program that follows: the main window or the end message.</summary>
+    Private Function StartChild(sExe As String, sHome As String, ByRef sNext As String, ByRef wMain As Long) As Process
+        Dim before As Dictionary(Of Long, String) = TopWindows()
+        Dim psi As New ProcessStartInfo("mono", """" & sExe & """") With {.UseShellExecute = False}
+        psi.EnvironmentVariables("HOME") = sHome
+        psi.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(sHome, ".config")
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        Dim p As Process = Process.Start(psi)
+        Dim wM As Long = WaitWindow(Function(w, s) Not before.ContainsKey(w) AndAlso s.StartsWith("Util - GedShow"), 60)
+        Dim wBox As Long = WaitWindow(Function(w, s) SameClient(w, wM) AndAlso s = "Programm Nachricht", 60)
+        Assert.True(wBox <> 0 AndAlso ClickButton(wBox, "OK"), "trial message")
+        Dim wNext As Long = WaitWindow(Function(w, s) SameClient(w, wM) AndAlso (s.EndsWith("Lizenz fehlt") OrElse s.StartsWith("Fehlende Lizenz")), 60)
+        sNext = TopWindows()(wNext)
+        If sNext.StartsWith("Fehlende Lizenz") Then
+            Assert.DoesNotContain("Lizenz fehlt", TopWindows()(wM))
+            ClickButton(wNext, "OK")
+        End If
+        wMain = wM
+        Return p
+    End Function
+
+    <Fact>
+    Public Sub Trial_EndsProgramAfterTwentyStarts()
+        Dim sExe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GedShow.exe")
+        Dim sHome As String = NewDir()
+        Dim sNext As String = "", wMain As Long
+        For i As Integer = 1 To 20
+            Using p As Process = StartChild(sExe, sHome, sNext, wMain)
+                Assert.Equal("Util - GedShow  -  Lizenz fehlt", sNext)
+                p.Kill()
+                p.WaitForExit()
+            End Using
+            ' the next start may get the same window ids once these are gone
+            Dim tEnd As Date = Now.AddSeconds(10)
+            Do While TopWindows().ContainsKey(wMain) AndAlso Now < tEnd
+                Threading.Thread.Sleep(100)
+            Loop
+        Next
+        Using p As Process = StartChild(sExe, sHome, sNext, wMain)
+            Assert.StartsWith("Fehlende Lizenz", sNext)
+            Assert.True(p.WaitForExit(30000), "program ends after the last trial start")
+            Assert.Equal(0, p.ExitCode)
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,130 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Text
+
+' Test data and helpers for 006_ModPlac: a small UTF-8 GEDCOM, the 7-column reference table, the settings files,
+' the main form's default instance opened with its Load run, the program's file dialog answered with a path.
+Public Module ModPlacHelp
+
+    ''' <summary>Header of the reference table: [FormDataP] 2= of map-de.lng.</summary>
+    Public ReadOnly RefHead As String = String.Join(vbTab, {"PLAC_alt", "PLAC_neu", "_GOV", "LATI", "LONG", "Auslassen", "Spezielles"})
+
+    Public ReadOnly GedLines As String() = {
+        "0 HEAD", "1 SOUR TEST", "1 CHAR UTF-8",
+        "0 @I1@ INDI", "1 NAME Hans /Muster/", "1 BIRT", "2 DATE ABT 1800 TO ABT 1810", "2 PLAC Berlin",
+        "3 _GOV OLDGOV", "3 MAP", "4 LATI N1.0", "4 LONG E1.0", "2 SOUR @S1@", "1 DEAT", "2 PLAC Hamburg",
+        "0 @I2@ INDI", "1 NAME Anna /Beispiel/", "1 BAPM", "2 PLAC Muenchen", "1 DEAT", "2 PLAC Unbekannt", "1 BIRT",
+        "0 @F1@ FAM", "1 MARR", "2 PLAC Köln", "1 HUSB @I1@", "1 WIFE @I2@",
+        "0 TRLR"}
+
+    Public ReadOnly RefLines As String() = {
+        RefHead,
+        "Berlin" & vbTab & "Berlin, Brandenburg, Deutschland" & vbTab & "BERLINJO62PM" & vbTab & "N52.5" & vbTab & "E13.4" & vbTab & vbTab,
+        "Hamburg" & vbTab & vbTab & vbTab & vbTab & vbTab & "nicht eindeutig" & vbTab,
+        "Muenchen" & vbTab & "München, Bayern" & vbTab & vbTab & vbTab & vbTab & vbTab & "Tippfehler",
+        "",
+        "Potsdam" & vbTab & "Potsdam, Brandenburg" & vbTab & "POTSDAJO62" & vbTab & "N52.4" & vbTab & "E13.1" & vbTab & vbTab}
+
+    ''' <summary>Writes lines as UTF-8 without BOM and returns the path.</summary>
+    Public Function WriteFile(sPath As String, sLines As IEnumerable(Of String)) As String
+        File.WriteAllText(sPath, String.Join(vbLf, sLines) & vbLf, New UTF8Encoding(False))
+        Return sPath
+    End Function
+
+    ''' <summary>A data folder with tree.ged and plac.txt, and a config folder (XDG_CONFIG_HOME) whose GedMapPro\ModPlac.ini
+    ''' names them with the given flags (Nothing: no ini).</summary>
+    Public Function MakeCase(ByRef sDir As String, ByRef sCfg As String, Optional sFlags As String = "11111¤11¤unbekannt") As String
+        sDir = NewDir()
+        sCfg = NewDir()
+        Directory.CreateDirectory(Path.Combine(sCfg, "GedMapPro"))
+        Dim sGed As String = WriteFile(Path.Combine(sDir, "tree.ged"), GedLines)
+        WriteFile(Path.Combine(sDir, "plac.txt"), RefLines)
+        If sFlags IsNot Nothing Then
+            WriteFile(Path.Combine(sCfg, "GedMapPro", "ModPlac.ini"), {"// ini¤" & sGed & "¤" & Path.Combine(sDir, "plac.txt") & "¤" & sFlags})
+        End If
+        Return sGed
+    End Function
+
+    ''' <summary>Opens the main form as the program does: its default instance, shown, so that its Load runs
+    ''' (settings from XDG_CONFIG_HOME = sCfg).</summary>
+    Public Function OpenForm(sCfg As String) As ModPlac.FrmModPlac
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", sCfg)
+        Dim f As ModPlac.FrmModPlac = ModPlac.My.MyProject.Forms.FrmModPlac
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>Runs act; when the program's file dialog dlg opens, types sFile into its name box and clicks its Open button.</summary>
+    Public Sub PickFile(dlg As FileDialog, sFile As String, act As Action)
+        Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim cmb As ComboBox = CType(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(dlg), ComboBox)
+        Dim cmd As Button = CType(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(dlg), Button)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               If cmb.Visible Then
+                                   t.Stop()
+                                   cmb.Text = sFile
+                                   cmd.PerformClick()
+                               End If
+                           End Sub
+        t.Start()
+        Try
+            act()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>An executable shell script that appends "name arguments" to rec.txt in its folder (a stand-in editor).</summary>
+    Public Function MakeTool(sDir As String, sName As String) As String
+        Dim sPath As String = Path.Combine(sDir, sName)
+        File.WriteAllText(sPath, "#!/bin/sh" & vbLf & "echo """ & sName & " $*"" >> """ & Path.Combine(sDir, "rec.txt") & """" & vbLf)
+        Process.Start("chmod", "+x """ & sPath & """").WaitForExit()
+        Return sPath
+    End Function
+
+    ''' <summary>Waits until rec.txt in sDir holds n lines and returns them.</summary>
+    Public Function Recorded(sDir As String, n As Integer) As String()
+        Dim sRec As String = Path.Combine(sDir, "rec.txt")
+        Dim l As String() = {}
+        For i As Integer = 1 To 100
+            If File.Exists(sRec) Then l = File.ReadAllLines(sRec)
+            If l.Length >= n Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Return l
+    End Function
+
+    ''' <summary>Starts mono with the given program and arguments in sWorkDir, with its own HOME and XDG_CONFIG_HOME; returns the exit code.</summary>
+    Public Function RunMono(sExe As String, sArgs As String, sWorkDir As String, sCfg As String, Optional sMonoPath As String = "") As Integer
+        Dim psi As New ProcessStartInfo("mono", """" & sExe & """ " & sArgs) With {.UseShellExecute = False, .WorkingDirectory = sWorkDir}
+        psi.EnvironmentVariables("HOME") = sCfg
+        psi.EnvironmentVariables("XDG_CONFIG_HOME") = sCfg
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        psi.EnvironmentVariables("LANG") = "de_DE.UTF-8"
+        If sMonoPath <> "" Then psi.EnvironmentVariables("MONO_PATH") = sMonoPath
+        Using p As Process = Process.Start(psi)
+            If Not p.WaitForExit(90000) Then
+                p.Kill()
+                Return -1
+            End If
+            Return p.ExitCode
+        End Using
+    End Function
+
+End Module
+
+''' <summary>Entry of the child process of the Close test (End there ends only the child).</summary>
+Public Module ModPlacChild
+    Public Sub CloseRun()
+        Dim f As ModPlac.FrmModPlac = ModPlac.My.MyProject.Forms.FrmModPlac
+        f.Show()
+        Application.DoEvents()
+        f.chkCsv.Checked = True
+        f.chkPlacSkip.Checked = False
+        f.txtSupP.Text = "irgendwo;Unbekannt"
+        f.cmdClose.PerformClick()
+    End Sub
+End Module
