@@ -636,6 +636,11 @@ Partial Public Class frmGedShow
     prbMain.Maximum = iIdxM + 1
 
     Dim sIdx As String
+    ' sIndiSS may already be sorted: iRowI gives the row of each person's original index.
+    Dim iRowI(iRecI - 1) As Integer
+    For ii = 0 To iRecI - 1
+      iRowI(CInt(sIndiSS(0, ii))) = ii
+    Next
     For ii = 0 To iIdxM
       If ii Mod 50 = 0 Then
         prbMain.Value = Math.Min(ii, prbMain.Maximum)
@@ -654,16 +659,16 @@ Partial Public Class frmGedShow
       If sIdx.Length > 0 Then
         iIdx = FindIndexOf("I"c, sIdx)
         If iIdx > -1 Then
-          sFamSS(1, ii) = sIndiSS(1, iIdx)
-          sFamSS(2, ii) = sIndiSS(2, iIdx)
+          sFamSS(1, ii) = sIndiSS(1, iRowI(iIdx))
+          sFamSS(2, ii) = sIndiSS(2, iRowI(iIdx))
         End If
       End If
       sIdx = sDatF(3, ii)
       If sIdx.Length > 0 Then
         iIdx = FindIndexOf("I"c, sIdx)
         If iIdx > -1 Then
-          sFamSS(3, ii) = sIndiSS(1, iIdx)
-          sFamSS(4, ii) = sIndiSS(2, iIdx)
+          sFamSS(3, ii) = sIndiSS(1, iRowI(iIdx))
+          sFamSS(4, ii) = sIndiSS(2, iRowI(iIdx))
         End If
       End If
       ' Fehlenden Husb / Wife ausgleichen

@@ -508,6 +508,9 @@ Partial Public Class FrmGovCheck
             ' sTz is the separator used for display in the list. WriteTsvN turns it back into tabs
             ' on output, so both replacements must use the same value.
             sHead = sZeile.Replace(sTz, vbTab)
+            ' Copy writes only the columns read per row (label, lat, long or the name), so the
+            ' header of modes 3 and 4 keeps only those.
+            If bTyp > 2 Then sHead = String.Join(vbTab, sHead.Split(CChar(vbTab)).Take(iDatTsv + 1))
             Select Case bTyp
                 Case 2
                     Dim sAbg() As String = sZeile.Split(CChar(vbTab))

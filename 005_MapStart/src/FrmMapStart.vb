@@ -1,4 +1,4 @@
-﻿Imports System.IO
+Imports System.IO
 Imports System.Environment
 
 Public Class FrmMapStart
@@ -399,7 +399,7 @@ Public Class FrmMapStart
 
         Dim ProzStart As New System.Diagnostics.Process
 
-        ProzStart.StartInfo.FileName = sPrePgmDir
+        ProzStart.StartInfo.FileName = sPrePgmDir.Replace("\"c, Path.DirectorySeparatorChar)
         ProzStart.Start()
 
     End Sub
@@ -408,7 +408,7 @@ Public Class FrmMapStart
 
         Dim ProzStart As New System.Diagnostics.Process
 
-        ProzStart.StartInfo.FileName = sModPgmDir
+        ProzStart.StartInfo.FileName = sModPgmDir.Replace("\"c, Path.DirectorySeparatorChar)
         ProzStart.Start()
 
     End Sub
@@ -479,7 +479,7 @@ Public Class FrmMapStart
     Private Sub StartProc(ByVal idx As Integer)
         Dim ProzStart As New System.Diagnostics.Process
 
-        ProzStart.StartInfo.FileName = sSpecBut(idx, 1)
+        ProzStart.StartInfo.FileName = sSpecBut(idx, 1).Replace("\"c, Path.DirectorySeparatorChar)
         ' Arguments are set only when the list gave options.
         If sSpecBut(idx, 5).Length > 0 Then ProzStart.StartInfo.Arguments = sSpecBut(idx, 5)
         ProzStart.Start()
@@ -507,9 +507,9 @@ Public Class FrmMapStart
 
         ' The copy in the user ini folder is preferred over the one beside the program.
         If File.Exists(sIniFile) Then
-            Process.Start(sIniFile)
+            Process.Start(sIniFile.Replace("\"c, Path.DirectorySeparatorChar))
         ElseIf File.Exists(sAppFile) Then
-            Process.Start(sAppFile)
+            Process.Start(sAppFile.Replace("\"c, Path.DirectorySeparatorChar))
         Else
             MessageBox.Show(Base.InsDat(lMb(42), sHelpFile, IniDir, "", ""), lMb(41), MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub

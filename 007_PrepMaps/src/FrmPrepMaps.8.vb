@@ -408,8 +408,8 @@ Partial Public Class FrmPrepMaps
                             ' in the lists.
                             If sTxt.Substring(i) = "</td></tr>" Then
                                 ' The region key is the file name after \vo3_ without .html, so
-                                ' ...\vo3_locn12.html gives locn12.
-                                i = aVo3F(iDir).ToString.LastIndexOf("\vo3_")
+                                ' ...\vo3_locn12.html gives locn12 (also with "/" as the separator).
+                                i = aVo3F(iDir).ToString.Replace("/", "\").LastIndexOf("\vo3_")
                                 If i > 0 Then
                                     sRk = aVo3F(iDir).ToString.Substring(i + 5).Replace(".html", "")
                                     ' aOfbPlac and aOfbPlac1 are filled together, so one index

@@ -89,8 +89,6 @@ Public Module GedShowHelp
 
     <DllImport("libX11.so.6")> Private Function XOpenDisplay(sName As IntPtr) As IntPtr
     End Function
-    <DllImport("libX11.so.6")> Private Function XCloseDisplay(d As IntPtr) As Integer
-    End Function
     <DllImport("libX11.so.6")> Private Function XDefaultRootWindow(d As IntPtr) As IntPtr
     End Function
     <DllImport("libX11.so.6")> Private Function XQueryTree(d As IntPtr, w As IntPtr, ByRef root As IntPtr, ByRef parent As IntPtr, ByRef children As IntPtr, ByRef n As Integer) As Integer
@@ -109,6 +107,29 @@ Public Module GedShowHelp
     End Function
     <DllImport("libXtst.so.6")> Private Function XTestFakeButtonEvent(d As IntPtr, button As UInteger, press As Boolean, delay As IntPtr) As Integer
     End Function
+
+    <UnmanagedFunctionPointer(CallingConvention.Cdecl)> Private Delegate Function XErrorHandler(d As IntPtr, e As IntPtr) As Integer
+    <DllImport("libX11.so.6")> Private Function XSetErrorHandler(h As XErrorHandler) As IntPtr
+    End Function
+    <DllImport("libX11.so.6", EntryPoint:="XSetErrorHandler")> Private Function XSetErrorHandlerPtr(h As IntPtr) As IntPtr
+    End Function
+    ' A window that closes while it is looked at gives BadWindow; Xlib's default handler would end the test host.
+    Private ReadOnly IgnoreErrors As XErrorHandler = Function(d, e) 0
+
+    Private dpy As IntPtr
+
+    ''' <summary>Runs act on the test's own display connection (opened once), ignoring X errors meanwhile.</summary>
+    Private Sub OnDisplay(act As Action(Of IntPtr))
+        If dpy = IntPtr.Zero Then dpy = XOpenDisplay(IntPtr.Zero)
+        If dpy = IntPtr.Zero Then Throw New InvalidOperationException("no X display")
+        Dim prev As IntPtr = XSetErrorHandler(IgnoreErrors)
+        Try
+            act(dpy)
+            XSync(dpy, False)
+        Finally
+            XSetErrorHandlerPtr(prev)
+        End Try
+    End Sub
 
     Private Function Children(d As IntPtr, w As IntPtr) As List(Of IntPtr)
         Dim r, p, c As IntPtr, n As Integer
@@ -136,20 +157,17 @@ Public Module GedShowHelp
     ''' <summary>Top-level windows on the display: id and title.</summary>
     Public Function TopWindows() As Dictionary(Of Long, String)
         Dim res As New Dictionary(Of Long, String)
-        Dim d As IntPtr = XOpenDisplay(IntPtr.Zero)
-        Try
-            For Each w As IntPtr In Children(d, XDefaultRootWindow(d))
-                res(w.ToInt64) = WinName(d, w)
-            Next
-        Finally
-            XCloseDisplay(d)
-        End Try
+        OnDisplay(Sub(d)
+                      For Each w As IntPtr In Children(d, XDefaultRootWindow(d))
+                          res(w.ToInt64) = WinName(d, w)
+                      Next
+                  End Sub)
         Return res
     End Function
 
     ''' <summary>Waits for a top-level window whose id and title fit; 0 after the timeout.</summary>
-    Public Function WaitWindow(fits As Func(Of Long, String, Boolean), iSec As Integer) As Long
-        Dim tEnd As Date = Now.AddSeconds(iSec)
+    Public Function WaitWindow(fits As Func(Of Long, String, Boolean), dSec As Double) As Long
+        Dim tEnd As Date = Now.AddSeconds(dSec)
         Do
             For Each kv In TopWindows()
                 If fits(kv.Key, kv.Value) Then Return kv.Key
@@ -166,29 +184,24 @@ Public Module GedShowHelp
 
     ''' <summary>Raises the window and clicks its button with the given text, as a user does with the mouse.</summary>
     Public Function ClickButton(w As Long, sButton As String) As Boolean
-        Dim d As IntPtr = XOpenDisplay(IntPtr.Zero)
-        Try
-            Dim todo As New Queue(Of IntPtr)(Children(d, New IntPtr(w)))
-            Do While todo.Count > 0
-                Dim c As IntPtr = todo.Dequeue()
-                If WinName(d, c) = sButton Then
-                    Dim x, y As Integer, ch As IntPtr
-                    XRaiseWindow(d, New IntPtr(w))
-                    XTranslateCoordinates(d, c, XDefaultRootWindow(d), 8, 8, x, y, ch)
-                    XTestFakeMotionEvent(d, -1, x, y, IntPtr.Zero)
-                    XTestFakeButtonEvent(d, 1, True, IntPtr.Zero)
-                    XTestFakeButtonEvent(d, 1, False, IntPtr.Zero)
-                    XSync(d, False)
-                    Return True
-                End If
-                For Each cc As IntPtr In Children(d, c)
-                    todo.Enqueue(cc)
-                Next
-            Loop
-        Finally
-            XCloseDisplay(d)
-        End Try
-        Return False
+        Dim boDone As Boolean = False
+        OnDisplay(Sub(d)
+                      Dim todo As New Queue(Of IntPtr)(Children(d, New IntPtr(w)))
+                      Do While todo.Count > 0 AndAlso Not boDone
+                          Dim c As IntPtr = todo.Dequeue()
+                          If WinName(d, c) = sButton Then
+                              Dim x, y As Integer, ch As IntPtr
+                              XRaiseWindow(d, New IntPtr(w))
+                              XTranslateCoordinates(d, c, XDefaultRootWindow(d), 8, 8, x, y, ch)
+                              XTestFakeMotionEvent(d, -1, x, y, IntPtr.Zero)
+                              XTestFakeButtonEvent(d, 1, True, IntPtr.Zero)
+                              XTestFakeButtonEvent(d, 1, False, IntPtr.Zero)
+                              boDone = True
+                          End If
+                          todo = New Queue(Of IntPtr)(todo.Concat(Children(d, c)))
+                      Loop
+                  End Sub)
+        Return boDone
     End Function
 
 End Module

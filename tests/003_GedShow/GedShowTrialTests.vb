@@ -16,12 +16,22 @@ Public Class GedShowTrialTests
         Dim p As Process = Process.Start(psi)
         Dim wM As Long = WaitWindow(Function(w, s) Not before.ContainsKey(w) AndAlso s.StartsWith("Util - GedShow"), 60)
         Dim wBox As Long = WaitWindow(Function(w, s) SameClient(w, wM) AndAlso s = "Programm Nachricht", 60)
-        Assert.True(wBox <> 0 AndAlso ClickButton(wBox, "OK"), "trial message")
-        Dim wNext As Long = WaitWindow(Function(w, s) SameClient(w, wM) AndAlso (s.EndsWith("Lizenz fehlt") OrElse s.StartsWith("Fehlende Lizenz")), 60)
+        Assert.True(wBox <> 0, "trial message")
+        ' a click on a window that is not yet mapped is lost: click again until the program goes on
+        Dim wNext As Long = 0
+        Dim tEnd As Date = Now.AddSeconds(60)
+        Do While wNext = 0 AndAlso Now < tEnd
+            ClickButton(wBox, "OK")
+            wNext = WaitWindow(Function(w, s) SameClient(w, wM) AndAlso (s.EndsWith("Lizenz fehlt") OrElse s.StartsWith("Fehlende Lizenz")), 1)
+        Loop
+        Assert.True(wNext <> 0, "program goes on after the trial message")
         sNext = TopWindows()(wNext)
         If sNext.StartsWith("Fehlende Lizenz") Then
             Assert.DoesNotContain("Lizenz fehlt", TopWindows()(wM))
-            ClickButton(wNext, "OK")
+            Do While Not p.HasExited AndAlso Now < tEnd
+                ClickButton(wNext, "OK")
+                p.WaitForExit(1000)
+            Loop
         End If
         wMain = wM
         Return p

@@ -184,10 +184,10 @@ Public Class GovCheckTests
 
     <Fact>
     Public Sub J3_PosFileListsHitsMarksNearestCopiesAndSaves()
-        Dim sTsv As String = Tsv("pos.tsv", "Pos Benennung" & vbTab & "Lati" & vbTab & "Long",
-                                 "Kirche A" & vbTab & "52.5167" & vbTab & "13.4",
-                                 "Acker B" & vbTab & "52.4" & vbTab & "13.07",
-                                 "Meer C" & vbTab & "10" & vbTab & "10")
+        Dim sTsv As String = Tsv("pos.tsv", "Pos Benennung" & vbTab & "Lati" & vbTab & "Long" & vbTab & "Quelle",
+                                 "Kirche A" & vbTab & "52.5167" & vbTab & "13.4" & vbTab & "KB 1",
+                                 "Acker B" & vbTab & "52.4" & vbTab & "13.07" & vbTab & "KB 2",
+                                 "Meer C" & vbTab & "10" & vbTab & "10" & vbTab & "KB 3")
         Dim f As FrmGovCheck = Open()
         f.rdbPos.Checked = True
         f.chkTsv.Checked = True
@@ -216,7 +216,7 @@ Public Class GovCheckTests
         Assert.Same(f.tabTsvList, f.TabMain.SelectedTab)
         Assert.Equal(3, Lines(Path.Combine(sDir, "pos_new-1.tsv")).Length)  ' backup of the last auto-save
 
-        Press(f.cmdSave)
+        Press(f.cmdSave)                                                 ' header: only the columns a row brings
         Assert.Equal({"Pos Benennung	Lati	Long	GOV Kennung	Bezeichnung GOV	Latitude GOV	Longitude GOV",
                       "Kirche A	52.5167	13.4	BERLINJO62PM	Berlin (deu); Berlin (eng); Berlin (pol)	52.516667	13.4",
                       "Acker B	52.4	13.07	POTSDAJO62DJ	Potsdam (deu); Poczdam (pol)	52.4	13.066667"}, Lines(Path.Combine(sDir, "pos_new.tsv")))
@@ -354,7 +354,7 @@ Public Class GovCheckTests
             If File.Exists(sEdited) AndAlso Lines(sEdited).Length = 3 Then Exit For
             Threading.Thread.Sleep(50)
         Next
-        Assert.Equal({"pos_new.log", "pos.tsv", "pos_new.tsv"}, Lines(sEdited).Select(Function(s) Path.GetFileName(s)).ToArray)
+        Assert.Equal({"pos.tsv", "pos_new.log", "pos_new.tsv"}, Lines(sEdited).Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s).ToArray)
 
         ' the links go to the system's browser; without one here, the program's error box names the address
         Press(f.cmdStart)

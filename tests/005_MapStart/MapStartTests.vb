@@ -41,6 +41,29 @@ Public Class MapStartTests
         Return f
     End Function
 
+    ''' <summary>The program as its users start it: "mono MapStart.exe" in the program folder, as a child process with its own home,
+    ''' data folder (sIni), temp folder (sUsr/tmp) and http_proxy; returns it once its window is shown (wMain).</summary>
+    Private Function StartChild(ByRef wMain As IntPtr) As Process
+        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(sApp, "MapStart.exe") & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Directory.CreateDirectory(Path.Combine(sUsr, "tmp"))
+        For Each kv As String() In {({"HOME", sUsr}), ({"XDG_CONFIG_HOME", sUsr}), ({"TMPDIR", Path.Combine(sUsr, "tmp")}), ({"http_proxy", "http://127.0.0.1:8765"}), ({"MONO_IOMAP", "all"})}
+            psi.EnvironmentVariables(kv(0)) = kv(1)
+        Next
+        File.WriteAllText(Path.Combine(sIni, "MapSetting.ini"), ";;;10;" & Path.GetFileName(sUsr))       ' user name: a title of its own
+        Dim p As Process = Process.Start(psi)
+        lKids.Add(p.Id)
+        wMain = FindWindow("Gedcom Map Programme  -  " & Path.GetFileName(sUsr))
+        Return p
+    End Function
+
+    ''' <summary>Waits up to 20 s for a file to reach the size of its source (a download).</summary>
+    Private Shared Sub WaitFor(sFile As String, sLike As String)
+        For i As Integer = 1 To 200
+            If File.Exists(sFile) AndAlso File.Exists(sLike) AndAlso New FileInfo(sFile).Length = New FileInfo(sLike).Length Then Return
+            Threading.Thread.Sleep(100)
+        Next
+    End Sub
+
     ''' <summary>An exe in the program folder: the built program if there, else a stand-in (a copy of MapStart.exe) removed after the test.</summary>
     Private Sub NeedExe(sName As String)
         Dim s As String = Path.Combine(sApp, sName)
@@ -49,35 +72,27 @@ Public Class MapStartTests
         lMade.Add(s)
     End Sub
 
-    ''' <summary>Command line (program, arguments) of the process this test host started for sExe; mono runs a .exe as "mono-sgen exe args".</summary>
+    ''' <summary>Command line (program, arguments) of the process this test host started for sExe, if it is still running 1.5 s later;
+    ''' mono runs a .exe as "mono-sgen exe args".</summary>
     Private Function Kid(sExe As String) As List(Of String)
         Dim sMe As String = Process.GetCurrentProcess().Id.ToString
         For i As Integer = 1 To 100
             For Each d As String In Directory.GetDirectories("/proc")
                 Try
                     Dim sStat As String = File.ReadAllText(d & "/stat")
-                    Dim sCl As String = File.ReadAllText(d & "/cmdline")
-                    If sCl.Contains(sExe) Then File.AppendAllText("/tmp/kiddbg.txt", i & " " & sStat.Substring(0, 40) & " " & sCl.Replace(ChrW(0), "|") & vbLf)
                     If sStat.Substring(sStat.LastIndexOf(")") + 2).Split(" "c)(1) <> sMe Then Continue For
                     Dim l As List(Of String) = File.ReadAllText(d & "/cmdline").Split(ChrW(0)).Select(Function(x) x.Replace("\", "/")).ToList()
                     Dim iPgm As Integer = l.FindIndex(Function(x) x.EndsWith("/" & sExe))
                     If iPgm < 0 Then Continue For
                     lKids.Add(CInt(Path.GetFileName(d)))
+                    Threading.Thread.Sleep(1500)                ' came up: still running after its start
+                    If Not File.Exists(d & "/stat") OrElse File.ReadAllText(d & "/stat").Contains(") Z ") Then Return New List(Of String)
                     Return l.Skip(iPgm).Where(Function(x) x <> "").ToList()
                 Catch ex As Exception
                 End Try
             Next
             Threading.Thread.Sleep(50)
         Next
-        Dim dbg As New List(Of String)
-        For Each d As String In Directory.GetDirectories("/proc")
-            Try
-                Dim sStat As String = File.ReadAllText(d & "/stat")
-                dbg.Add(d & " " & sStat.Substring(0, Math.Min(60, sStat.Length)) & " " & File.ReadAllText(d & "/cmdline").Replace(ChrW(0), "|"))
-            Catch ex As Exception
-            End Try
-        Next
-        File.AppendAllLines("/tmp/kiddbg.txt", {"== " & sMe & " " & sExe}.Concat(dbg.Where(Function(x) x.Contains("mono") OrElse x.Contains(".exe"))))
         Return New List(Of String)
     End Function
 
@@ -154,6 +169,7 @@ Public Class MapStartTests
         NeedExe("GedShow.exe")
         NeedExe("BatchRun.exe")
         Dim sGed As String = Path.Combine(sUsr, "familie.ged")
+        File.WriteAllText(sGed, "0 HEAD" & vbCrLf & "1 CHAR UTF-8" & vbCrLf & "0 TRLR" & vbCrLf)
         File.WriteAllLines(Path.Combine(sIni, "_start-map.txt"), {
             "// eigene Knöpfe",
             "1;Zeigen;GedShow.exe," & sGed & ";r;B;y",
@@ -295,6 +311,35 @@ Public Class MapStartTests
         Assert.Equal(File.ReadAllBytes(Path.Combine(sWww, "map-setup.exe")), File.ReadAllBytes(FrmMapStart.sSetUpStart))
         Assert.Equal(Today.ToString("yyyyMMdd") & ";" & Today.AddDays(30).ToString("yyyyMMdd") & ";30", File.ReadAllLines(Path.Combine(sIni, "MapStart.ini"))(0))
         Assert.Single(seen)
+    End Sub
+
+    <Fact>
+    Public Sub Install_StartsTheDownloadedSetupAndEndsMapStart()
+        StandInServer.Ensure()
+        Dim w As IntPtr
+        Dim p As Process = StartChild(w)
+        Press(w, AscW("d"), Alt)                                    ' Up&date
+        Dim u As IntPtr = FindWindow("Internet Update", w.ToInt64)
+        Press(u, AscW("s"), Alt)                                    ' &Start: the check
+        WaitFor(Path.Combine(sIni, "MapStart.ini"), Path.Combine(sIni, "MapStart.ini"))
+        Press(u, AscW("d"), Alt)                                    ' &Download
+        WaitFor(Path.Combine(sUsr, "tmp", "map-setup.exe"), Path.Combine(sApp, "www", "map", "map-setup.exe"))
+        Press(u, AscW("i"), Alt)                                    ' &Installation
+
+        Assert.True(p.WaitForExit(15000))
+        Assert.Equal(0, p.ExitCode)
+        Assert.Contains("map-setup.exe: Platzhalter anstelle des Setups", p.StandardOutput.ReadToEnd())
+        Assert.True(File.Exists(Path.Combine(sIni, "map-help.pdf")))
+    End Sub
+
+    <Fact>
+    Public Sub Exit_EndsTheProgram()
+        Dim w As IntPtr
+        Dim p As Process = StartChild(w)
+        Assert.NotEqual(IntPtr.Zero, w)
+        Press(w, AscW("c"), Alt)                                    ' S&chließen
+        Assert.True(p.WaitForExit(10000))
+        Assert.Equal(0, p.ExitCode)
     End Sub
 
     <Fact>

@@ -86,14 +86,14 @@ Public Class PrepMapsTests
     End Function
 
     ''' <summary>Rows of a written TSV file, cells joined by "|" (a quoted cell may hold line feeds).</summary>
-    Private Shared Function Rows(sFile As String) As List(Of String)
+    Private Shared Function Rows(sFile As String, Optional sJoin As String = "|") As List(Of String)
         Dim l As New List(Of String)
         Dim sb As New StringBuilder
         Dim boQ As Boolean = False
         For Each c As Char In File.ReadAllText(sFile, Encoding.UTF8).Replace(vbCr, "")
             If c = """"c Then boQ = Not boQ
             If c = vbLf AndAlso Not boQ Then
-                l.Add(sb.ToString.Replace(vbTab, "|"))
+                l.Add(sb.ToString.Replace(vbTab, sJoin))
                 sb.Clear()
             Else
                 sb.Append(c)
@@ -102,8 +102,8 @@ Public Class PrepMapsTests
         Return l
     End Function
 
-    Private Function Tsv(sKind As String) As List(Of String)
-        Return Rows(sGed.Replace(".ged", "_pm" & sKind & ".tsv"))
+    Private Function Tsv(sKind As String, Optional sJoin As String = "|") As List(Of String)
+        Return Rows(sGed.Replace(".ged", "_pm" & sKind & ".tsv"), sJoin)
     End Function
 
     Private Function TsvFiles() As String()
@@ -132,7 +132,7 @@ Public Class PrepMapsTests
         End Try
     End Sub
 
-    ''' <summary>An executable shell script that appends "name arguments" to rec.txt in sDirTool and then waits a moment.</summary>
+    ''' <summary>An executable shell script that appends "name arguments" to rec.txt in sDirTool (a stand-in editor or browser).</summary>
     Private Shared Function Tool(sDirTool As String, sName As String) As String
         Dim sPath As String = Path.Combine(sDirTool, sName)
         File.WriteAllText(sPath, "#!/bin/sh" & vbLf & "echo """ & sName & " $*"" >> """ & Path.Combine(sDirTool, "rec.txt") & """" & vbLf)
@@ -166,6 +166,61 @@ Public Class PrepMapsTests
             End If
             Return p.ExitCode
         End Using
+    End Function
+
+    ''' <summary>Like Answer, but only for message boxes (file dialogs are left to PickFile).</summary>
+    Private Shared Function Boxes(act As Action, ParamArray results() As DialogResult) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick,
+            Sub()
+                For Each m As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    If m.Modal AndAlso m.Visible AndAlso m.GetType().Name.Contains("MessageBox") AndAlso known.Add(m) Then
+                        Dim fld = m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                        seen.Add(m.Text & "|" & CStr(fld.GetValue(m)))
+                        m.DialogResult = If(seen.Count <= results.Length, results(seen.Count - 1), DialogResult.OK)
+                        m.Close()
+                        Exit For
+                    End If
+                Next
+            End Sub
+        t.Start()
+        Try
+            act()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    ''' <summary>Arguments of the process that this test host started for sExe (found in /proc); the process is then ended.</summary>
+    Private Shared Function Kid(sExe As String) As List(Of String)
+        Dim sMe As String = Process.GetCurrentProcess().Id.ToString
+        For i As Integer = 1 To 100
+            For Each d As String In Directory.GetDirectories("/proc")
+                Try
+                    Dim sStat As String = File.ReadAllText(d & "/stat")
+                    If sStat.Substring(sStat.LastIndexOf(")") + 2).Split(" "c)(1) <> sMe Then Continue For
+                    Dim l As List(Of String) = File.ReadAllText(d & "/cmdline").Split(ChrW(0)).Select(Function(x) x.Replace("\", "/")).ToList()
+                    Dim iPgm As Integer = l.FindIndex(Function(x) x.EndsWith("/" & sExe))
+                    If iPgm < 0 Then Continue For
+                    Process.GetProcessById(CInt(Path.GetFileName(d))).Kill()
+                    Return l.Skip(iPgm + 1).Where(Function(x) x <> "").ToList()
+                Catch ex As Exception
+                End Try
+            Next
+            Threading.Thread.Sleep(50)
+        Next
+        Return New List(Of String)
+    End Function
+
+    ''' <summary>Opens the form with the control file (recent list) and clicks Start, answering the confirmation with Yes.</summary>
+    Private Function RunStart(ParamArray sSet() As String) As FrmPrepMaps
+        Dim f As FrmPrepMaps = StartWith(Mmsd("job.mmsd", sSet))
+        Answer(Sub() f.cmdStart.PerformClick(), DialogResult.Yes)
+        Return f
     End Function
 
 #End Region
@@ -228,4 +283,258 @@ Public Class PrepMapsTests
         Assert.Contains("Auswahl mit Nachkommen: 2 Personen mit Ort und Datum", File.ReadAllText(Path.Combine(sDir, "tree_pm.log")))
     End Sub
 
+    ' Job 2: control files through the recent list, the dialog and saving; a change is asked about before switching;
+    ' saving into the program folder is refused.
+    <Fact>
+    Public Sub ControlFiles_LoadSwitchAndSave()
+        WriteLines(sGed, GedLines)
+        Dim sA As String = Mmsd("a.mmsd")
+        Dim sB As String = Mmsd("b.mmsd", "SuchOpt=0110", "SuchTxt=¤¤Köln¤1840-1860")
+        Dim f As FrmPrepMaps = StartWith(sA, sB)
+        Assert.Equal("@I3@", f.txtIndi.Text)
+        Assert.True(f.cmdStart.Enabled)
+
+        f.chkNachk.Checked = True
+        Dim seen As List(Of String) = Boxes(Sub() f.cmbMmsdDatei.SelectedIndex = 1, DialogResult.No)
+        Assert.Equal({"Speichern mmsd-Datei|Die mmsd-Datei wurde geändert." & vbCrLf & "Sollen die Änderungen gespeichert werden?"}, seen)
+        Assert.True(f.rdbGroup.Checked)
+        Assert.Equal("Köln|1840-1860", f.txtPlac.Text & "|" & f.txtDate.Text)
+        Assert.Equal({sB, sA}, f.cmbMmsdDatei.Items.Cast(Of String).ToArray)
+
+        PickFile(f.fileLade, sA, Sub() f.cmdMmsdLade.PerformClick())
+        Assert.Equal("@I3@", f.txtIndi.Text)
+        Assert.True(f.rdbIndi.Checked)
+
+        Dim sIn As String = Path.Combine(sApp, "x.mmsd")
+        seen = Boxes(Sub() PickFile(f.fileSave, sIn, Sub() f.cmdMmsdSpeicher.PerformClick()))
+        Assert.Equal({"Speichern|Die Datei darf nicht im Programmordner gespeichert werden." & vbCrLf & "Bitte einen anderen Ordner wählen."}, seen)
+        Assert.False(File.Exists(sIn))
+
+        Dim sC As String = Path.Combine(sDir, "c.mmsd")
+        f.txtIndi.Text = "@I1@"
+        PickFile(f.fileSave, sC, Sub() f.cmdMmsdSpeicher.PerformClick())
+        Assert.Equal("Steuerdatei gespeichert", Status(f))
+        Assert.Equal({"// PrepMaps Definition, Version 2.0.0", "GedFile=" & sGed, "DbOpt=0¤¤¤", "SuchOpt=1010", "SuchTxt=@I1@¤¤¤", "TsvOpt=100010",
+                      "TsvTxt=", "TsvNud=10", "LogOpt=0000", "OthOpt=000¤", "DbTested=000000", "SpecOpt=0", ""},
+                     File.ReadAllLines(sC).Where(Function(s, i) i = 0 OrElse Not s.StartsWith("//")).ToArray)
+        Assert.Equal({sC, sA, sB}, f.cmbMmsdDatei.Items.Cast(Of String).ToArray)
+    End Sub
+
+    ' Job 2, closing: Close asks about changes and writes the recent list to GedMapPro\PrepMaps.ini (child process: Close
+    ' ends the program).
+    <Fact>
+    Public Sub Close_AsksAndSavesRecentList()
+        WriteLines(sGed, GedLines)
+        Dim sA As String = Mmsd("a.mmsd")
+        Dim sB As String = Mmsd("b.mmsd", "SuchOpt=1001")
+        WriteLines(Path.Combine(sIni, "PrepMaps.ini"), {sA & ";" & sB})
+        Dim sBin As String = NewDir()
+        Dim ab As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("PrepMapsClose"), AssemblyBuilderAccess.Save, sBin)
+        Dim mb As ModuleBuilder = ab.DefineDynamicModule("PrepMapsClose", "PrepMapsClose.exe")
+        Dim tb As TypeBuilder = mb.DefineType("Start", TypeAttributes.Public)
+        Dim mMain As MethodBuilder = tb.DefineMethod("Main", MethodAttributes.Public Or MethodAttributes.Static, GetType(Void), Type.EmptyTypes)
+        mMain.GetILGenerator().Emit(OpCodes.Call, GetType(PrepMapsChild).GetMethod("CloseRun"))
+        mMain.GetILGenerator().Emit(OpCodes.Ret)
+        tb.CreateType()
+        ab.SetEntryPoint(mMain, PEFileKinds.WindowApplication)
+        ab.Save("PrepMapsClose.exe")
+        Directory.CreateDirectory(Path.Combine(sBin, "lng"))
+        File.Copy(Path.Combine(sApp, "lng", "map-de.lng"), Path.Combine(sBin, "lng", "map-de.lng"))
+
+        Assert.Equal(0, RunMono(Path.Combine(sBin, "PrepMapsClose.exe"), "", sApp))
+
+        Assert.Equal({"Speichern mmsd-Datei|Die mmsd-Datei wurde geändert." & vbLf & "Sollen die Änderungen gespeichert werden?"},
+                     File.ReadAllText(Path.Combine(sCfg, "seen.txt")).Replace(vbCr, "").Split(New String() {vbLf & "##" & vbLf}, StringSplitOptions.RemoveEmptyEntries))
+        Assert.Equal({sB & ";" & sA}, File.ReadAllLines(Path.Combine(sIni, "PrepMaps.ini")))
+    End Sub
+
+    ' Job 3: choose the GEDCOM, clear the search criteria, reset, caption language, database set-up.
+    <Fact>
+    Public Sub FormJobs_GedSearchResetLanguageDatabase()
+        WriteLines(sGed, GedLines)
+        Dim f As FrmPrepMaps = Start()
+
+        PickFile(f.fileLade, sGed, Sub() f.cmdGedLade.PerformClick())
+        Assert.Equal(sGed, f.txtGedDatei.Text)
+        Assert.Equal(Path.Combine(sDir, "tree_pm*.tsv"), f.lblTsvFile.Text)
+        Assert.True(f.cmdStart.Enabled)
+
+        f.rdbGroup.Checked = True
+        f.chkVorf.Checked = False
+        f.chkNachk.Checked = True
+        f.txtPlac.Text = "Köln"
+        f.txtDate.Text = "1800-1900"
+        f.cmdLoeTag.PerformClick()
+        Assert.True(f.rdbIndi.Checked AndAlso f.chkVorf.Checked AndAlso Not f.chkNachk.Checked)
+        Assert.Equal("", f.txtPlac.Text & f.txtGov.Text & f.txtDate.Text & f.txtIndi.Text)
+
+        CType(f.tabHead.Parent, TabControl).SelectedTab = f.tabHead
+        f.rdbLngEn.Checked = True
+        Assert.Equal("-en", f.lblLngOsm.Text)
+        Assert.True(f.txtTextGomEn.Visible AndAlso Not f.txtTextGomDe.Visible)
+        Assert.Equal("Persons found in this location", f.txtTextGomEn.Lines(6))
+
+        f.cmbDb.SelectedIndex = 2
+        Assert.Equal("URL der TNG-Installation|TNG-Baum|TNG DB", f.lblLink.Text & "|" & f.lblStbKenn.Text & "|" & f.lblDbSelect1.Text)
+        Assert.Equal("Place in online family tree", f.txtTextGomEn.Lines(7))
+        CType(f.tabBase.Parent, TabControl).SelectedTab = f.tabBase
+        Assert.True(f.txtLinkUrl.Visible AndAlso Not f.txtLinkOfb.Visible)
+
+        f.cmdNeu.PerformClick()
+        Assert.Equal("", f.txtGedDatei.Text)
+        Assert.Equal(0, f.cmbDb.SelectedIndex)
+        Assert.Equal("Lade eine ged-Datei + wähle Definitionen", Status(f))
+    End Sub
+
+    ' Job 3, link test: the address built from the database set-up goes to the browser and the answer is kept. Without a
+    ' browser the error is shown; a program at the built address (database "fiche": URL + identifier) stands in for one.
+    <Fact>
+    Public Sub LinkTest_OpensAddressAndKeepsAnswer()
+        Dim sTool As String = NewDir()
+        Tool(sTool, "browser")
+        Dim f As FrmPrepMaps = Start()
+        f.cmbDb.SelectedIndex = 1
+        f.chkLinkName.Checked = True
+        f.txtLinkOfb.Text = "musterort"
+        Dim seen As List(Of String) = Boxes(Sub() f.cmdLinkTest.PerformClick())
+        Assert.StartsWith("Info über Ausnahmefehler / Datei Fehler|Fehlernachricht in Modul [ Browser ] bei" & vbCrLf & """Process.Start(https://ofb.genealogy.net/musterort/)"":", seen.Single)
+        Assert.Equal(Color.Pink, f.txtLinkOfb.BackColor)
+
+        f.cmbDb.SelectedIndex = 4
+        f.txtLinkUrl.Text = sTool
+        f.txtStbKenn.Text = "/browser/"
+        seen = Boxes(Sub() f.cmdLinkTest.PerformClick(), DialogResult.Yes)
+        Assert.Equal({"Link-Test|Die Adresse" & vbCrLf & sTool & "/browser" & vbCrLf & "wurde im Browser geöffnet." & vbCrLf & "Wurde die richtige Seite angezeigt?"}, seen)
+        Assert.Equal({"browser "}, Recorded(sTool, 1))
+        Assert.Equal(SystemColors.Window, f.txtLinkUrl.BackColor)
+        Boxes(Sub() f.cmdLinkTest.PerformClick(), DialogResult.No)
+        Assert.Equal(Color.Pink, f.txtLinkUrl.BackColor)
+    End Sub
+
+    ' Job 4: GEDCOM, log and a chosen TSV open in the editors of MapSetting.ini; a right click opens the GEDCOM in GedShow.exe
+    ' of the program folder.
+    <Fact>
+    Public Sub EditButtons_OpenFilesInEditors()
+        Dim sTool As String = NewDir()
+        WriteLines(Path.Combine(sIni, "MapSetting.ini"), {Tool(sTool, "ged.sh") & ";;" & Tool(sTool, "log.sh") & ";10;"})
+        WriteLines(sGed, GedLines)
+        Dim sLog As String = WriteLines(Path.Combine(sDir, "tree_pm.log"), {"log"})
+        Dim sTsv As String = WriteLines(Path.Combine(sDir, "tree_pmov-de.tsv"), {"tsv"})
+        Dim f As FrmPrepMaps = StartWith(Mmsd("a.mmsd"))
+
+        f.cmdEditGed.PerformClick()
+        f.cmdEditLog.PerformClick()
+        PickFile(f.fileLade, sTsv, Sub() f.cmdEditTsv.PerformClick())
+        Assert.Equal({"ged.sh " & sGed, "log.sh " & sLog, "log.sh " & sTsv}, Recorded(sTool, 3).OrderBy(Function(s) s))
+
+        Dim sShow As String = Path.Combine(sApp, "GedShow.exe")
+        If Not File.Exists(sShow) Then
+            File.WriteAllText(sShow, "#!/bin/sh" & vbLf & "sleep 20" & vbLf)
+            Process.Start("chmod", "+x """ & sShow & """").WaitForExit()
+            lMade.Add(sShow)
+        End If
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.cmdEditGed, {New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)})
+        Assert.Equal({sGed}, Kid("GedShow.exe"))
+    End Sub
+
+    ' Rule: places without their own coordinates take them (and the GOV id) from the place records, from one kind only:
+    ' _LOC (by the xref under the PLAC), else _PLAC, else _PLAC_DEFN (by the place name, read in the file's own encoding).
+    <Theory>
+    <InlineData("LOC", "3 _LOC @L1@|0 @L1@ _LOC|1 NAME Köln|1 _GOV KOELNJO30FW|1 MAP|2 LATI N50.9375|2 LONG E6.9603")>
+    <InlineData("PLAC", "0 _PLAC Köln|1 MAP|2 LATI N50.9375|2 LONG E6.9603|1 _GOV KOELNJO30FW")>
+    <InlineData("ANSI", "0 _PLAC Köln|1 MAP|2 LATI N50.9375|2 LONG E6.9603|1 _GOV KOELNJO30FW")>
+    <InlineData("PLAC_DEFN", "0 _PLAC_DEFN|1 PLAC Köln|2 MAP|3 LATI N50.9375|3 LONG E6.9603|2 _GOV KOELNJO30FW")>
+    Public Sub PlaceRecords_GiveCoordinates(sKind As String, sRecords As String)
+        Dim l As New List(Of String) From {"0 HEAD", "1 CHAR " & If(sKind = "ANSI", "ANSI", "UTF-8"),
+            "0 @I1@ INDI", "1 NAME Hans /Müller/", "1 BIRT", "2 DATE 1850", "2 PLAC Köln"}
+        Dim sRec() As String = sRecords.Split("|"c)
+        If sKind = "LOC" Then l.Add(sRec(0))
+        l.AddRange(sRec.Skip(If(sKind = "LOC", 1, 0)))
+        l.Add("0 TRLR")
+        WriteLines(sGed, l, If(sKind = "ANSI", Encoding.GetEncoding(1252), Nothing))
+
+        RunStart("SuchTxt=@I1@¤¤¤")
+
+        Assert.Equal({"°North and °East|Köln|50.9375|6.9603|" & GovOsmDe & "|""Müller, 1850, 1x ""|1||"}, Tsv("ov-de").Skip(1).ToArray)
+    End Sub
+
+    ' Rule: no map file without people to map: a group with nobody born there in those years stops after the search;
+    ' a start person without coordinates (and no mapped ancestors) stops after the ancestor pass.
+    <Fact>
+    Public Sub Selection_WithoutMappablePeople_WritesNoFiles()
+        WriteLines(sGed, GedLines)
+        Dim f As FrmPrepMaps = RunStart("SuchOpt=0110", "SuchTxt=¤¤Köln¤1900-1950")
+        Assert.Equal("Keine Person zu den Suchkriterien gefunden", Status(f))
+        f.Close()
+
+        f = RunStart("SuchTxt=@I4@¤¤¤")
+        Assert.Empty(TsvFiles())
+        Assert.Contains("Auswahl mit Vorfahren: 0 Personen mit Ort und Datum", File.ReadAllText(Path.Combine(sDir, "tree_pm.log")))
+    End Sub
+
+    ' Rule: the links per database type (cmbDb): surnames link to the person page, places with more than one event to
+    ' the place page (OSM: [[address |text]]).
+    <Theory>
+    <InlineData("1¤¤¤", "[[https://ofb.genealogy.net/famreport.php?ofb=musterort&ID=I1|Müller]], ab 1850, 1x ", "")>
+    <InlineData("2¤baum¤https://tng.example.org¤", "[[https://tng.example.org/pedigree.php?tree=baum&personID=I1|Müller]], 1850-1910, 1x ",
+                "[[https://tng.example.org/placesearch.php?tree=baum&psearch=Bonn |● Personen mit Ereignissen an diesem Ort ]]")>
+    <InlineData("3¤baum¤https://wt.example.org/¤", "[[https://wt.example.org/individual.php?ged=baum&pid=I1|Müller]], 1850-1910, 1x ",
+                "[[https://wt.example.org/placelist.php?ged=baum&parent%5B%5D=Bonn |● Personen mit Ereignissen an diesem Ort ]]")>
+    <InlineData("4¤/fiche.php/¤https://f.example.org¤", "[[https://f.example.org/fiche.php?&type=fiche&i=1|Müller]], 1850-1910, 1x ", "")>
+    Public Sub Links_PerDatabaseType(sDb As String, sKoeln As String, sBonnLink As String)
+        WriteLines(sGed, GedLines)
+        Dim iDb As Integer = CInt(sDb.Substring(0, 1))
+        RunStart("DbOpt=" & sDb, "TsvOpt=101110", "TsvTxt=musterort", "DbTested=" & "000000".Remove(iDb, 1).Insert(iDb, "1"))
+
+        Dim l As List(Of String) = Tsv("ov-de", vbTab)
+        Assert.Equal("""" & sKoeln & """", l(1).Split(CChar(vbTab))(5))
+        Assert.Equal(sBonnLink, l(2).Split(CChar(vbTab))(7))
+    End Sub
+
+    ' Rule: a local OFB export (database 5): places link to the place index of the export (vo3_locn*.html), residences
+    ' (RESI.PLAC with coordinates) are added as places; in the special
+    ' build (maintainer name in MapSetting.ini) the OSM file gets LocKey/LocFile from _LfdNr2PlacName.tsv of the OFB folder.
+    <Fact>
+    Public Sub OfbExport_ResidencesAndLocKeys()
+        Dim sOfb As String = NewDir()
+        WriteLines(Path.Combine(sOfb, "_LfdNr2PlacName.tsv"), {"LfdNr" & vbTab & "LocKey" & vbTab & "Ort" & vbTab & "LocFile", "1" & vbTab & "K7" & vbTab & "Köln, NRW" & vbTab & "koeln"})
+        WriteLines(Path.Combine(sOfb, "vo3_locn1.html"), {"<html>", "<a name=""i12""></a>Köln, NRW</td></tr>"})
+        WriteLines(Path.Combine(sIni, "MapSetting.ini"), {";;;10;Max_Muster_Beispielstadt"})
+        WriteLines(sGed, {"0 HEAD", "1 CHAR UTF-8", "0 @I1@ INDI", "1 NAME Hans /Müller/", "1 BIRT", "2 DATE 1850", "2 PLAC Köln, NRW", "3 MAP", "4 LATI N50.9375", "4 LONG E6.9603",
+                          "1 DEAT", "2 DATE 1900", "2 PLAC Köln, NRW", "1 RESI", "2 PLAC Düren", "3 MAP", "4 LATI N50.8", "4 LONG E6.48", "1 RESI", "2 PLAC Jülich", "3 _GOV JUELICJO30", "0 TRLR"})
+
+        RunStart("SuchTxt=@I1@¤¤¤", "DbOpt=5¤kenn¤https://ofb.example.org¤" & sOfb, "TsvOpt=101110", "OthOpt=001¤", "DbTested=000001", "SpecOpt=1")
+
+        Assert.Equal({"Gruppe|Location|Latitude|Longitude|LinktoGOV|Surname|Persons|PLAC||LocKey|LocFile",
+                      "°North and °East|Köln, NRW|50.9375|6.9603||""[[https://ofb.example.org/de/kenn/ofb3kI1.html|Müller]], 1850-1900, 1x ""|1|[[https://ofb.example.org/de/kenn/vo3_locn1.html#i12 |● Ortsverzeichnis im OFB Personenbericht ]]||K7|koeln",
+                      "°North and °East|Düren|50.8|6.48|||||"}, Tsv("ov-de"))
+    End Sub
+
 End Class
+
+''' <summary>Entry of the child process of the Close test (End there ends only the child): switches to the second recent
+''' control file, changes an option, answers the question on Close with No and records it in seen.txt of the settings folder.</summary>
+Public Module PrepMapsChild
+    Public Sub CloseRun()
+        Dim f As PrepMaps.FrmPrepMaps = PrepMaps.My.MyProject.Forms.FrmPrepMaps
+        f.Show()
+        Application.DoEvents()
+        f.cmbMmsdDatei.SelectedIndex = 1
+        f.chkVorf.Checked = True
+        Dim sSeen As String = Path.Combine(Environment.GetEnvironmentVariable("XDG_CONFIG_HOME"), "seen.txt")
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick,
+            Sub()
+                For Each m As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    If m.Modal AndAlso m.Visible AndAlso m.GetType().Name.Contains("MessageBox") Then
+                        Dim fld = m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                        File.AppendAllText(sSeen, m.Text & "|" & CStr(fld.GetValue(m)) & vbLf & "##" & vbLf)
+                        m.DialogResult = DialogResult.No
+                        m.Close()
+                    End If
+                Next
+            End Sub
+        t.Start()
+        f.cmdClose.PerformClick()
+    End Sub
+End Module
