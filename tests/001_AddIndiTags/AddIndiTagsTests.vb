@@ -275,12 +275,12 @@ Namespace Ait001
                 ' help: first the data folder, then the program folder
                 Click(f.cmdHilfe)
                 Assert.Equal(" " & d & "/cfg\GedcomSerPro\AddIndiTags.pdf nicht gefunden", f.tssLabel.Text)
-                Recorder(d & "/app/AddIndiTags.pdf", d & "/help.txt")
+                Recorder(d & "/app/AddIndiTags.pdf", d & "/help.txt", True)
                 Click(f.cmdHilfe)
-                Assert.Empty(Recorded(d & "/help.txt"))
-                Recorder(CfgDir(d) & "/AddIndiTags.pdf", d & "/help2.txt")
+                Assert.Equal({d & "/app/AddIndiTags.pdf"}, Recorded(d & "/help.txt"))
+                Recorder(CfgDir(d) & "/AddIndiTags.pdf", d & "/help.txt", True)
                 Click(f.cmdHilfe)
-                Assert.Empty(Recorded(d & "/help2.txt"))
+                Assert.Equal({CfgDir(d) & "/AddIndiTags.pdf"}, Recorded(d & "/help.txt"))
             Finally
                 f.Close()
             End Try

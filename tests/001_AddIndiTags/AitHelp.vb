@@ -97,9 +97,9 @@ Public Module AitHelp
         GetType(FrmAddIndiTags).GetField(sName, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, v)
     End Sub
 
-    ''' <summary>An executable stand-in that appends its arguments, one per line, to sRec.</summary>
-    Public Function Recorder(sFile As String, sRec As String) As String
-        File.WriteAllText(sFile, "#!/bin/sh" & vbLf & "for a in ""$@""; do echo ""$a"" >> '" & sRec & "'; done" & vbLf)
+    ''' <summary>An executable stand-in that appends its arguments (with boSelf its own path first), one per line, to sRec.</summary>
+    Public Function Recorder(sFile As String, sRec As String, Optional boSelf As Boolean = False) As String
+        File.WriteAllText(sFile, "#!/bin/sh" & vbLf & "for a in " & If(boSelf, """$0"" ", "") & """$@""; do echo ""$a"" >> '" & sRec & "'; done" & vbLf)
         Process.Start("chmod", "+x '" & sFile & "'").WaitForExit()
         Return sFile
     End Function

@@ -157,9 +157,10 @@ Public Class ModPlacTests
             Assert.Equal("GedShow.exe " & sGed, Recorded(sTool, 6)(5))
 
             Dim sSeen As List(Of String) = Answer(Sub() f.cmdEditCsv.PerformClick())
-            Assert.True(sSeen.Count = 0 OrElse sSeen(0).Contains("Process.Start(" & Path.Combine(sDir, "tree_mpl.csv") & ")"))
+            Assert.True(sSeen.Count = 0 OrElse sSeen(0).Contains("Process.Start(" & Path.Combine(sDir, "tree_mpl.csv") & ")"), String.Join("#", sSeen))
             sSeen = Answer(Sub() f.cmdHome.PerformClick())
-            Assert.True(sSeen.Count = 0 OrElse sSeen(0).Contains("Process.Start(http://127.0.0.1:8765/)"))
+            ' Without a browser the code's own message (lMb(6) with "Browser") comes up.
+            Assert.True(sSeen.Count = 0 OrElse sSeen(0).Contains("Browser-Datei nicht gefunden"), String.Join("#", sSeen))
             f.cmdHilfe.PerformClick()
             Assert.Equal(sCfg & "\GedMapPro\ModPlac.pdf nicht gefunden", Status(f))
             Assert.Equal(Color.Red, f.tssLabel.ForeColor)
