@@ -293,13 +293,13 @@ Public Class FrmFind3Gen
     End Sub
 
     Private Sub GedFileInit()
-        ' Lowercasing lets ".GED" match; only the ".ged" at the end is replaced, so "c:\fam\tree.ged" gives
+        ' Lowercasing lets ".GED" match the Replace calls, so "c:\fam\tree.ged" gives
         ' tree_f3g.log, tree_f3g.tsv and tree_f3g.txt in the same folder.
         sGedFile = txtGedDatei.Text.ToLower
-        sFiLog = System.Text.RegularExpressions.Regex.Replace(sGedFile, "\.ged$", "_f3g.log")
-        lblTsvFile.Text = System.Text.RegularExpressions.Regex.Replace(sGedFile, "\.ged$", "_f3g.tsv")
+        sFiLog = sGedFile.Replace(".ged", "_f3g.log")
+        lblTsvFile.Text = sGedFile.Replace(".ged", "_f3g.tsv")
         sTsvFile = lblTsvFile.Text
-        lblTxtFile.Text = System.Text.RegularExpressions.Regex.Replace(sGedFile, "\.ged$", "_f3g.txt")
+        lblTxtFile.Text = sGedFile.Replace(".ged", "_f3g.txt")
         sTxtFile = lblTxtFile.Text
 
         cmdStart.Enabled = True

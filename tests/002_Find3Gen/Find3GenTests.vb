@@ -163,7 +163,7 @@ Public Class Find3GenTests
 
         Assert.Equal(1, seen.Count)
         Assert.StartsWith("Sicherheitsabfrage|4 Personen als Basismenge gefunden.", seen(0))
-        Assert.Equal(" Erstellung abgeschlossen - Fehler: 0 Datum + 1 Personen nicht gefunden", f.tssLabel.Text)
+        Assert.Equal("  Erstellung abgeschlossen - Fehler: 0 Datum + 1 Personen nicht gefunden", f.tssLabel.Text)
         Assert.Equal({"I1 0", "I10 1a", "I11 1b", "I13 2a", "I14 2b", "I15 2d", "I16 2c", "I2 0", "I4 0", "I5 0", "I9 1a"}, Groups())
         Dim sTsv() As String = Out("tsv")
         Assert.Equal("IndiId" & vbTab & "Name" & vbTab & "Geb-Dat" & vbTab & "Geb-Ort" & vbTab & "Gruppe" & vbTab & "Eltern" & vbTab & "Partner", sTsv(0))
@@ -232,7 +232,8 @@ Public Class Find3GenTests
     Public Sub Settings_LoadedAtStart_SavedAsCloseSavesThem()
         WriteGroupsGed()
         Start(sGed & "¤Musterdorf¤¤90¤140")
-        Assert.Equal("Map Dienste - Find3Gen  -  Freeware", f.Text)
+        Assert.Equal({"Map Dienste - Find3Gen  -  Freeware", "Version:   2.0.0"}, {f.Text, f.lblVersion.Text})
+        Assert.StartsWith("Gruppe 1: 1. Nachkommengeneration", f.lblExpl4.Text)        ' from the form's resources
         Assert.Equal({sGed, "Musterdorf", "", "90", "140"}, {f.txtGedDatei.Text, f.txtPlac.Text, f.txtGov.Text, f.nudPersYrP.Value.ToString, f.nudPersYrE.Value.ToString})
         Assert.Equal(Path.Combine(sDir, "familie_f3g.txt"), f.lblTxtFile.Text)
 

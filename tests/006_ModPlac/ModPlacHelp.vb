@@ -4,12 +4,12 @@ Imports System.Text
 
 ' Test data and helpers for 006_ModPlac: a small UTF-8 GEDCOM, the 7-column reference table, the settings files,
 ' the main form's default instance opened with its Load run, the program's file dialog answered with a path.
-Public Module ModPlacHelp
+Public Class ModPlacHelp
 
     ''' <summary>Header of the reference table: [FormDataP] 2= of map-de.lng.</summary>
-    Public ReadOnly RefHead As String = String.Join(vbTab, {"PLAC_alt", "PLAC_neu", "_GOV", "LATI", "LONG", "Auslassen", "Spezielles"})
+    Public Shared ReadOnly RefHead As String = String.Join(vbTab, {"PLAC_alt", "PLAC_neu", "_GOV", "LATI", "LONG", "Auslassen", "Spezielles"})
 
-    Public ReadOnly GedLines As String() = {
+    Public Shared ReadOnly GedLines As String() = {
         "0 HEAD", "1 SOUR TEST", "1 CHAR UTF-8",
         "0 @I1@ INDI", "1 NAME Hans /Muster/", "1 BIRT", "2 DATE ABT 1800 TO ABT 1810", "2 PLAC Berlin",
         "3 _GOV OLDGOV", "3 MAP", "4 LATI N1.0", "4 LONG E1.0", "2 SOUR @S1@", "1 DEAT", "2 PLAC Hamburg",
@@ -17,7 +17,7 @@ Public Module ModPlacHelp
         "0 @F1@ FAM", "1 MARR", "2 PLAC Köln", "1 HUSB @I1@", "1 WIFE @I2@",
         "0 TRLR"}
 
-    Public ReadOnly RefLines As String() = {
+    Public Shared ReadOnly RefLines As String() = {
         RefHead,
         "Berlin" & vbTab & "Berlin, Brandenburg, Deutschland" & vbTab & "BERLINJO62PM" & vbTab & "N52.5" & vbTab & "E13.4" & vbTab & vbTab,
         "Hamburg" & vbTab & vbTab & vbTab & vbTab & vbTab & "nicht eindeutig" & vbTab,
@@ -26,14 +26,14 @@ Public Module ModPlacHelp
         "Potsdam" & vbTab & "Potsdam, Brandenburg" & vbTab & "POTSDAJO62" & vbTab & "N52.4" & vbTab & "E13.1" & vbTab & vbTab}
 
     ''' <summary>Writes lines as UTF-8 without BOM and returns the path.</summary>
-    Public Function WriteFile(sPath As String, sLines As IEnumerable(Of String)) As String
+    Public Shared Function WriteFile(sPath As String, sLines As IEnumerable(Of String)) As String
         File.WriteAllText(sPath, String.Join(vbLf, sLines) & vbLf, New UTF8Encoding(False))
         Return sPath
     End Function
 
     ''' <summary>A data folder with tree.ged and plac.txt, and a config folder (XDG_CONFIG_HOME) whose GedMapPro\ModPlac.ini
     ''' names them with the given flags (Nothing: no ini).</summary>
-    Public Function MakeCase(ByRef sDir As String, ByRef sCfg As String, Optional sFlags As String = "11111¤11¤unbekannt") As String
+    Public Shared Function MakeCase(ByRef sDir As String, ByRef sCfg As String, Optional sFlags As String = "11111¤11¤unbekannt") As String
         sDir = NewDir()
         sCfg = NewDir()
         Directory.CreateDirectory(Path.Combine(sCfg, "GedMapPro"))
@@ -46,17 +46,19 @@ Public Module ModPlacHelp
     End Function
 
     ''' <summary>Opens the main form as the program does: its default instance, shown, so that its Load runs
-    ''' (settings from XDG_CONFIG_HOME = sCfg).</summary>
-    Public Function OpenForm(sCfg As String) As ModPlac.FrmModPlac
+    ''' (settings from XDG_CONFIG_HOME = sCfg, which the form reads when it is created).</summary>
+    Public Shared Function OpenForm(sCfg As String) As ModPlac.FrmModPlac
+        Dim sOld As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", sCfg)
         Dim f As ModPlac.FrmModPlac = ModPlac.My.MyProject.Forms.FrmModPlac
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", sOld)
         f.Show()
         Application.DoEvents()
         Return f
     End Function
 
     ''' <summary>Runs act; when the program's file dialog dlg opens, types sFile into its name box and clicks its Open button.</summary>
-    Public Sub PickFile(dlg As FileDialog, sFile As String, act As Action)
+    Public Shared Sub PickFile(dlg As FileDialog, sFile As String, act As Action)
         Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
         Dim cmb As ComboBox = CType(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(dlg), ComboBox)
         Dim cmd As Button = CType(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(dlg), Button)
@@ -78,7 +80,7 @@ Public Module ModPlacHelp
     End Sub
 
     ''' <summary>An executable shell script that appends "name arguments" to rec.txt in its folder (a stand-in editor).</summary>
-    Public Function MakeTool(sDir As String, sName As String) As String
+    Public Shared Function MakeTool(sDir As String, sName As String) As String
         Dim sPath As String = Path.Combine(sDir, sName)
         File.WriteAllText(sPath, "#!/bin/sh" & vbLf & "echo """ & sName & " $*"" >> """ & Path.Combine(sDir, "rec.txt") & """" & vbLf)
         Process.Start("chmod", "+x """ & sPath & """").WaitForExit()
@@ -86,7 +88,7 @@ Public Module ModPlacHelp
     End Function
 
     ''' <summary>Waits until rec.txt in sDir holds n lines and returns them.</summary>
-    Public Function Recorded(sDir As String, n As Integer) As String()
+    Public Shared Function Recorded(sDir As String, n As Integer) As String()
         Dim sRec As String = Path.Combine(sDir, "rec.txt")
         Dim l As String() = {}
         For i As Integer = 1 To 100
@@ -98,7 +100,7 @@ Public Module ModPlacHelp
     End Function
 
     ''' <summary>Starts mono with the given program and arguments in sWorkDir, with its own HOME and XDG_CONFIG_HOME; returns the exit code.</summary>
-    Public Function RunMono(sExe As String, sArgs As String, sWorkDir As String, sCfg As String, Optional sMonoPath As String = "") As Integer
+    Public Shared Function RunMono(sExe As String, sArgs As String, sWorkDir As String, sCfg As String, Optional sMonoPath As String = "") As Integer
         Dim psi As New ProcessStartInfo("mono", """" & sExe & """ " & sArgs) With {.UseShellExecute = False, .WorkingDirectory = sWorkDir}
         psi.EnvironmentVariables("HOME") = sCfg
         psi.EnvironmentVariables("XDG_CONFIG_HOME") = sCfg
@@ -114,11 +116,11 @@ Public Module ModPlacHelp
         End Using
     End Function
 
-End Module
+End Class
 
 ''' <summary>Entry of the child process of the Close test (End there ends only the child).</summary>
-Public Module ModPlacChild
-    Public Sub CloseRun()
+Public NotInheritable Class ModPlacChild
+    Public Shared Sub CloseRun()
         Dim f As ModPlac.FrmModPlac = ModPlac.My.MyProject.Forms.FrmModPlac
         f.Show()
         Application.DoEvents()
@@ -127,4 +129,4 @@ Public Module ModPlacChild
         f.txtSupP.Text = "irgendwo;Unbekannt"
         f.cmdClose.PerformClick()
     End Sub
-End Module
+End Class

@@ -6,6 +6,7 @@ Imports Xunit
 ' 006_ModPlac: one test per job through the main form's default instance (its Load run), the batch run and the
 ' Close run as child processes; then the error paths the conversion rests on.
 Public Class ModPlacTests
+    Inherits ModPlacHelp
 
     Private Shared Function Status(f As ModPlac.FrmModPlac) As String
         Return (f.tssLabel.Text & f.tssLabelB.Text).Trim
@@ -14,10 +15,12 @@ Public Class ModPlacTests
     <Fact>
     Public Sub Start_OpensDefaultInstanceWithTexts()
         Dim sCfg As String = NewDir()
+        Dim sOld As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", sCfg)
         Dim app As New ModPlac.My.MyApplication()
         app.GetType().GetMethod("OnCreateMainForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(app, Nothing)
         Dim f As Form = CType(app.ApplicationContext.MainForm, Form)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", sOld)
         Assert.Same(ModPlac.My.MyProject.Forms.FrmModPlac, f)
         f.Show()
         Try
