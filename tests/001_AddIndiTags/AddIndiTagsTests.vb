@@ -174,7 +174,7 @@ Namespace Ait001
             Dim f = Start(d)
             Try
                 Assert.Equal("", f.txtGedDatei.Text)
-                PickFile(Sub() Click(f.cmdGedLade), sGed)
+                PickFile(f.fileLade, sGed, Sub() Click(f.cmdGedLade))
                 Assert.Equal(sGed, f.txtGedDatei.Text)
                 Assert.Equal(d & "/fam_adt.ged", f.lblGedFileNew.Text)
                 Assert.True(f.cmdStart.Enabled)
@@ -182,11 +182,11 @@ Namespace Ait001
                 f.chkRefStdTag.Checked = True
                 f.chkRefStammN.Checked = True
                 f.chkRefObje.Checked = True
-                PickFile(Sub() Click(f.cmdRefLadeS), sRef)
-                PickFile(Sub() Click(f.cmdLadeStammN), sRef)
-                PickFile(Sub() Click(f.cmdLadeObje), sRef)
+                PickFile(f.fileLade, sRef, Sub() Click(f.cmdRefLadeS))
+                PickFile(f.fileLade, sRef, Sub() Click(f.cmdLadeStammN))
+                PickFile(f.fileLade, sRef, Sub() Click(f.cmdLadeObje))
                 Assert.Equal({sRef, sRef, sRef}, {f.txtRefDateiS.Text, f.txtRefStammN.Text, f.txtRefObje.Text})
-                PickFile(Sub() Click(f.cmdLadeObje), "")
+                PickFile(f.fileLade, "", Sub() Click(f.cmdLadeObje))
                 Assert.Equal(sRef, f.txtRefObje.Text)
                 Assert.Contains("Aktion abgebrochen", f.tssLabel.Text)
                 ' the folder dialog opens at the nearest existing folder; the choice is stored with "\"
@@ -267,7 +267,7 @@ Namespace Ait001
                 Directory.CreateDirectory(d & "/app")
                 Recorder(d & "/app/GedShow.exe", d & "/show.txt")
                 SetFld(f, "sAppDir", d & "/app")
-                GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.cmdEditTxtN, {New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)})
+                RaiseOn(f.cmdEditTxtN, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0))
                 Assert.Equal({d & "/fam_adt.ged"}, Recorded(d & "/show.txt"))
                 ' the CSV goes to the system's association, which this machine lacks: the error box names it
                 Dim seen = Answer(Sub() Click(f.cmdEditCsv), DialogResult.OK)

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports AddIndiTags
 
 ' Helpers of the 001_AddIndiTags tests: start the default instance of FrmAddIndiTags on a fresh settings folder,
-' write the small GEDCOM and TSV files, click as the user does, pick files in the file dialog.
+' write the small GEDCOM and TSV files (clicks and the file dialog: tests/Common/Dialogs.vb, Programs.vb).
 Namespace Ait001
 
 Public Module AitHelp
@@ -21,8 +21,7 @@ Public Module AitHelp
 
     ''' <summary>Writes a file whose lines are given (tab-separated tables), returns its path.</summary>
     Public Function Tsv(sFile As String, ParamArray sLines() As String) As String
-        File.WriteAllText(sFile, String.Join(vbLf, sLines) & vbLf)
-        Return sFile
+        Return WriteLines(sFile, sLines)
     End Function
 
     ''' <summary>The settings line as WriteIniFile writes it (fields 1..11 after the header).</summary>
@@ -45,51 +44,6 @@ Public Module AitHelp
         f.Show()
         Application.DoEvents()
         Return f
-    End Function
-
-    ''' <summary>Clicks a button as the user does: its tab page is shown first.</summary>
-    Public Sub Click(b As Button)
-        Dim c As Control = b.Parent
-        Do While c IsNot Nothing
-            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
-            c = c.Parent
-        Loop
-        Application.DoEvents()
-        b.PerformClick()
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>Runs act; types sFile into the file dialog that opens and presses "Open" ("" = Cancel).</summary>
-    Public Sub PickFile(act As Action, sFile As String)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick,
-            Sub()
-                For Each fm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If fm.Modal AndAlso fm.Visible Then
-                        t.Stop()
-                        Dim cb = AllCtl(fm).OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
-                        cb.Text = sFile
-                        AllCtl(fm).OfType(Of Button).First(Function(x) x.Text = If(sFile = "", "Cancel", "Open")).PerformClick()
-                        Exit For
-                    End If
-                Next
-            End Sub
-        t.Start()
-        Try
-            act()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
-    End Sub
-
-    Private Function AllCtl(c As Control) As List(Of Control)
-        Dim l As New List(Of Control)
-        For Each ch As Control In c.Controls
-            l.Add(ch)
-            l.AddRange(AllCtl(ch))
-        Next
-        Return l
     End Function
 
     ''' <summary>A private field of the form (e.g. the program folder sAppDir, the tool paths).</summary>

@@ -94,67 +94,6 @@ Public Class Find3GenTests
         Return Out("tsv").Skip(1).Select(Function(x) x.Split(ControlChars.Tab)(0) & " " & x.Split(ControlChars.Tab)(4)).OrderBy(Function(x) x).ToArray()
     End Function
 
-    Private Shared Function Field(o As Object, sName As String) As Object
-        Return o.GetType().BaseType.GetField(sName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(o)
-    End Function
-
-    ''' <summary>Runs act; the first modal window that opens meanwhile is handed to st.</summary>
-    Private Shared Sub OnDialog(act As Action, st As Action(Of Form))
-        Dim known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick,
-            Sub()
-                Dim m As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso Not known.Contains(x))
-                If m Is Nothing Then Return
-                t.Stop()
-                st(m)
-            End Sub
-        t.Start()
-        Try
-            act()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
-    End Sub
-
-    ''' <summary>A shell script that appends its name and arguments to record.txt.</summary>
-    Private Function Script(sFile As String) As String
-        File.WriteAllText(sFile, "#!/bin/sh" & vbLf & "echo ""$(basename ""$0"") $*"" >> " & sDir & "/record.txt" & vbLf)
-        Process.Start("chmod", "+x " & sFile).WaitForExit()
-        Return sFile
-    End Function
-
-    Private Function Recorded(n As Integer) As String()
-        Dim sRec As String = Path.Combine(sDir, "record.txt")
-        For i As Integer = 1 To 100
-            If File.Exists(sRec) AndAlso File.ReadAllLines(sRec).Length >= n Then Exit For
-            Threading.Thread.Sleep(50)
-        Next
-        Return If(File.Exists(sRec), File.ReadAllLines(sRec), New String() {})
-    End Function
-
-    ''' <summary>Arguments (program first) of the child this test host started for sExe; the child is ended.</summary>
-    Private Shared Function Kid(sExe As String) As List(Of String)
-        Dim sMe As String = Process.GetCurrentProcess().Id.ToString
-        For i As Integer = 1 To 100
-            For Each d As String In Directory.GetDirectories("/proc")
-                Try
-                    Dim sStat As String = File.ReadAllText(d & "/stat")
-                    If sStat.Substring(sStat.LastIndexOf(")") + 2).Split(" "c)(1) <> sMe Then Continue For
-                    Dim l As List(Of String) = File.ReadAllText(d & "/cmdline").Split(ChrW(0)).Select(Function(x) x.Replace("\", "/")).ToList()
-                    Dim iPgm As Integer = l.FindIndex(Function(x) x.EndsWith("/" & sExe))
-                    If iPgm < 0 Then Continue For
-                    Process.GetProcessById(CInt(Path.GetFileName(d))).Kill()
-                    Return l.Skip(iPgm).Where(Function(x) x <> "").ToList()
-                Catch ex As Exception
-                End Try
-            Next
-            Threading.Thread.Sleep(50)
-        Next
-        Return New List(Of String)
-    End Function
-
     <Fact>
     Public Sub Analysis_ForPlac_WritesTxtTsvLogWithAllGroups()
         WriteGroupsGed()
@@ -207,11 +146,7 @@ Public Class Find3GenTests
     Public Sub ChooseGedcom_ClearPlace()
         WriteGroupsGed()
         Start()
-        OnDialog(Sub() f.cmdGedLade.PerformClick(),
-                 Sub(m)
-                     CType(Field(f.fileLade, "fileNameComboBox"), ComboBox).Text = sGed
-                     CType(Field(f.fileLade, "openSaveButton"), Button).PerformClick()
-                 End Sub)
+        PickFile(f.fileLade, sGed, Sub() f.cmdGedLade.PerformClick())
         Assert.Equal(sGed, f.txtGedDatei.Text)
         Assert.Equal({Path.Combine(sDir, "familie_f3g.tsv"), Path.Combine(sDir, "familie_f3g.txt")}, {f.lblTsvFile.Text, f.lblTxtFile.Text})
         Assert.True(f.cmdStart.Enabled)
@@ -250,35 +185,35 @@ Public Class Find3GenTests
     <Fact>
     Public Sub Edit_OpensFilesInEditors_RightClickInGedShow_Help()
         WriteGroupsGed()
-        File.WriteAllText(Path.Combine(sIni, "MapSetting.ini"), Script(Path.Combine(sDir, "ged-ed")) & ";;" & Script(Path.Combine(sDir, "log-ed")) & ";;" & vbCrLf)
+        File.WriteAllText(Path.Combine(sIni, "MapSetting.ini"), MakeTool(sDir, "ged-ed") & ";;" & MakeTool(sDir, "log-ed") & ";;" & vbCrLf)
         For Each s As String In {"tsv", "txt", "log"}
             File.WriteAllText(Path.Combine(sDir, "familie_f3g." & s), s)
         Next
         Start(sGed & "¤Musterdorf¤¤100¤125")
 
         f.cmdEditGed.PerformClick()
-        Recorded(1)
+        Recorded(sDir, 1)
         f.cmdEditTsv.PerformClick()
-        Recorded(2)
+        Recorded(sDir, 2)
         f.cmdEditTxt.PerformClick()
-        Recorded(3)
+        Recorded(sDir, 3)
         f.cmdEditLog.PerformClick()
-        Assert.Equal({"ged-ed " & sGed, "log-ed " & sDir & "/familie_f3g.tsv", "log-ed " & sDir & "/familie_f3g.txt", "log-ed " & sDir & "/familie_f3g.log"}, Recorded(4))
+        Assert.Equal({"ged-ed " & sGed, "log-ed " & sDir & "/familie_f3g.tsv", "log-ed " & sDir & "/familie_f3g.txt", "log-ed " & sDir & "/familie_f3g.log"}, Recorded(sDir, 4))
 
         If Not File.Exists(Path.Combine(sApp, "GedShow.exe")) Then       ' stand-in: a copy of this program
             File.Copy(Path.Combine(sApp, "Find3Gen.exe"), Path.Combine(sApp, "GedShow.exe"))
             lMade.Add(Path.Combine(sApp, "GedShow.exe"))
         End If
-        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.cmdEditGed, {New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)})
+        RaiseOn(f.cmdEditGed, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
         Assert.Equal({sApp & "/GedShow.exe", sGed}, Kid("GedShow.exe"))
 
         ' Help: no Find3Gen.pdf -> red status; with one, it is opened through the system (stand-in: an executable pdf)
         f.cmdHilfe.PerformClick()
         Assert.EndsWith("Find3Gen.pdf nicht gefunden", f.tssLabel.Text)
         Assert.Equal(Color.Red, f.tssLabel.ForeColor)
-        Script(Path.Combine(sIni, "Find3Gen.pdf"))
+        MakeTool(sIni, "Find3Gen.pdf", sDir)
         f.cmdHilfe.PerformClick()
-        Assert.Equal("Find3Gen.pdf ", Recorded(5)(4))
+        Assert.Equal("Find3Gen.pdf ", Recorded(sDir, 5)(4))
     End Sub
 
     <Fact>

@@ -1,7 +1,5 @@
 Imports System.IO
 Imports System.Text
-Imports System.Reflection
-Imports System.Reflection.Emit
 Imports Xunit
 Imports GovCheck
 
@@ -34,22 +32,8 @@ Public Class GovCheckTests
         Return f
     End Function
 
-    ''' <summary>Clicks a button as the user does: its tab page shown first (a hidden button takes no click).</summary>
-    Private Sub Press(b As Button)
-        Dim p As Control = b.Parent
-        Do While p IsNot Nothing AndAlso Not TypeOf p Is TabPage
-            p = p.Parent
-        Loop
-        If p IsNot Nothing Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
-        Application.DoEvents()
-        b.PerformClick()
-        Application.DoEvents()
-    End Sub
-
     Private Function Tsv(sName As String, ParamArray sLines() As String) As String
-        Dim s As String = Path.Combine(sDir, sName)
-        File.WriteAllText(s, String.Join(vbCrLf, sLines) & vbCrLf, New UTF8Encoding(False))
-        Return s
+        Return WriteLines(Path.Combine(sDir, sName), sLines, sEnd:=vbCrLf)
     End Function
 
     Private Function Lines(sFile As String) As String()
@@ -67,22 +51,14 @@ Public Class GovCheckTests
     ''' <summary>Runs act; when the modal frmGovNachricht opens, notes its texts and clicks the button with the text sButton.</summary>
     Private Function AnswerNachricht(act As Action, sButton As String) As String
         Dim sSeen As String = ""
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each fm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If TypeOf fm Is frmGovNachricht AndAlso fm.Visible AndAlso sSeen = "" Then
-                                       sSeen = fm.Text & "|" & String.Join("|", fm.Controls.Cast(Of Control).Select(Function(c) c.Text))
-                                       fm.Controls.Cast(Of Control).OfType(Of Button).First(Function(b) b.Text = sButton).PerformClick()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            act()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        RunWithTimer(act, Sub(t)
+                              For Each fm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                  If TypeOf fm Is frmGovNachricht AndAlso fm.Visible AndAlso sSeen = "" Then
+                                      sSeen = fm.Text & "|" & String.Join("|", fm.Controls.Cast(Of Control).Select(Function(c) c.Text))
+                                      fm.Controls.Cast(Of Control).OfType(Of Button).First(Function(b) b.Text = sButton).PerformClick()
+                                  End If
+                              Next
+                          End Sub)
         Return sSeen
     End Function
 
@@ -107,17 +83,17 @@ Public Class GovCheckTests
     Public Sub J1_GovIdShowsNameAndCoordinates()
         Dim f As FrmGovCheck = Open()
         f.txtKen.Text = "POTSDAJO62DJ"
-        Press(f.cmdStart)
+        Click(f.cmdStart)
         Assert.Equal({"Potsdam", "52.4", "13.066667"}, {f.lblDbNameN.Text, f.lblDbLatiN.Text, f.lblDbLongN.Text})
         Assert.Equal("GOV Prüfung abgeschlossen", Status(f))
         Assert.Same(f.tabDef, f.TabMain.SelectedTab)
 
         f.chkAllNames.Checked = True                                     ' all languages, German first
-        Press(f.cmdStart)
+        Click(f.cmdStart)
         Assert.Equal("Potsdam (deu); Poczdam (pol)", f.lblDbNameN.Text)
 
         f.txtKen.Text = "UNBEKANNT"                                      ' unknown id: empty answer
-        Press(f.cmdStart)
+        Click(f.cmdStart)
         Assert.Equal({"", "", ""}, {f.lblDbNameN.Text, f.lblDbLatiN.Text, f.lblDbLongN.Text})
         Assert.Equal("GOV Kennung nicht gefunden", Status(f))
     End Sub
@@ -136,7 +112,7 @@ Public Class GovCheckTests
         Dim f As FrmGovCheck = Open()
         f.rdbAbg.Checked = True
         f.txtTsvDateiAbg.Text = sTsv
-        Press(f.cmdStart)
+        Click(f.cmdStart)
 
         Assert.Equal({"GOV-Kennung	Name	Lati	Long	Lati GOV	Long GOV	Bezeichnung GOV	Abgleichwert",
                       "BERLINJO62PM	Berlin	52.516667	13.4	52.516667	13.4	Berlin	0",
@@ -164,16 +140,16 @@ Public Class GovCheckTests
         Dim f As FrmGovCheck = Open()
         f.rdbAbg.Checked = True
         f.txtTsvDateiAbg.Text = sTsv
-        Press(f.cmdStart)                                                ' exact: both differ
+        Click(f.cmdStart)                                                ' exact: both differ
         Assert.EndsWith(vbTab & "3", Lines(Path.Combine(sDir, "opt_new.tsv"))(1))
 
         f.chkLaLoLike.Checked = True                                     ' "enthält": 52.516667 Like 52.5166*, 13.4 not Like 13.40*
-        Press(f.cmdStart)
+        Click(f.cmdStart)
         Assert.EndsWith(vbTab & "2", Lines(Path.Combine(sDir, "opt_new.tsv"))(1))
 
         f.chkLaLoTrim0.Checked = True                                    ' trailing zeros cut: 13.4 Like 13.4*
         f.chkKoordKomma.Checked = True                                   ' output coordinates with a comma
-        Press(f.cmdStart)
+        Click(f.cmdStart)
         Assert.Equal("BERLINJO62PM	Berlin	52,5166	13,40	52,516667	13,4	Berlin	0", Lines(Path.Combine(sDir, "opt_new.tsv"))(1))
         Dim sLog As String = File.ReadAllText(Path.Combine(sDir, "opt_new.log"))
         Assert.Contains("Vergleich auf ""enthält""", sLog)
@@ -193,30 +169,30 @@ Public Class GovCheckTests
         f.chkTsv.Checked = True
         f.txtTsvDateiPos.Text = sTsv
         f.nudPos.Value = 0.05D
-        Press(f.cmdStart)
+        Click(f.cmdStart)
         Assert.Same(f.tabListe, f.TabMain.SelectedTab)
         Assert.Equal("tsv-Zeile 1: Kirche A, 52.5167, 13.4", f.lblTsvDat.Text)
         Assert.Equal({"▶Berlin (deu); Berlin (eng); Berlin (pol) || Stadt || Berlin || BERLINJO62PM",
                       "Mitte (deu) || Ortsteil || Berlin || object_190315"}, Items(f.lstAus))
         Assert.Equal(0, f.lstAus.SelectedIndex)
 
-        Press(f.cmdNext)                                                 ' next row, then back
+        Click(f.cmdNext)                                                 ' next row, then back
         Assert.Equal("tsv-Zeile 2: Acker B, 52.4, 13.07", f.lblTsvDat.Text)
         Assert.Equal({"▶Potsdam (deu); Poczdam (pol) || Stadt || Brandenburg || POTSDAJO62DJ"}, Items(f.lstAus))
-        Press(f.cmdPrev)
+        Click(f.cmdPrev)
         Assert.Equal("tsv-Zeile 1: Kirche A, 52.5167, 13.4", f.lblTsvDat.Text)
 
         f.chkNextLine.Checked = True                                     ' auto-next after Copy, auto-save after each row
         f.nudSaveCnt.Value = 1
-        Press(f.cmdCopy)
+        Click(f.cmdCopy)
         Assert.Equal("tsv-Zeile 2: Acker B, 52.4, 13.07", f.lblTsvDat.Text)
         Assert.Equal(2, Lines(Path.Combine(sDir, "pos_new.tsv")).Length)
-        Press(f.cmdCopy)                                                 ' row 3 has no hits: skipped, all rows done
+        Click(f.cmdCopy)                                                 ' row 3 has no hits: skipped, all rows done
         Assert.Equal("Alle Zeilen der tsv-Datei verarbeitet", Status(f))
         Assert.Same(f.tabTsvList, f.TabMain.SelectedTab)
         Assert.Equal(3, Lines(Path.Combine(sDir, "pos_new-1.tsv")).Length)  ' backup of the last auto-save
 
-        Press(f.cmdSave)                                                 ' header: only the columns a row brings
+        Click(f.cmdSave)                                                 ' header: only the columns a row brings
         Assert.Equal({"Pos Benennung	Lati	Long	GOV Kennung	Bezeichnung GOV	Latitude GOV	Longitude GOV",
                       "Kirche A	52.5167	13.4	BERLINJO62PM	Berlin (deu); Berlin (eng); Berlin (pol)	52.516667	13.4",
                       "Acker B	52.4	13.07	POTSDAJO62DJ	Potsdam (deu); Poczdam (pol)	52.4	13.066667"}, Lines(Path.Combine(sDir, "pos_new.tsv")))
@@ -235,10 +211,10 @@ Public Class GovCheckTests
         f.txtPosLati.Text = "52.4"
         f.txtPosLong.Text = "13.07"
         f.nudPos.Value = 0.05D
-        Press(f.cmdStart)
+        Click(f.cmdStart)
         Assert.Equal("Prüfung GOV Positionsbereich abgeschlossen - 1 Zeilen in Liste", Status(f))
-        Press(f.cmdCopy)
-        Press(f.cmdSave)
+        Click(f.cmdCopy)
+        Click(f.cmdSave)
         Assert.Equal({"Pos Benennung	Latitude ori	Longitude ori	GOV Kennung	Bezeichnung GOV	Latitude GOV	Longitude GOV",
                       "--	52.4	13.07	POTSDAJO62DJ	Potsdam (deu); Poczdam (pol)	52.4	13.066667"},
                      Lines(Path.Combine(sDir, "GovCheck-Pos_new.tsv")))
@@ -246,13 +222,13 @@ Public Class GovCheckTests
         f.rdbOrt.Checked = True
         f.txtTsvDateiOrt.Text = Path.Combine(sDir, "ort.tsv")
         f.txtOrt.Text = "Neustadt, Sachsen"                              ' only the text before the comma is searched
-        Press(f.cmdStart)
+        Click(f.cmdStart)
         Assert.Equal({"Neustadt (deu) || Dorf || Brandenburg || NEUSTAJO50QI",
                       "Neustadt (deu) || Gemeinde || Brandenburg || NEUSTAJO61XE"}, Items(f.lstAus))
         Assert.Equal(-1, f.lstAus.SelectedIndex)
         f.lstAus.SelectedIndex = 1
-        Press(f.cmdCopy)
-        Press(f.cmdSave)
+        Click(f.cmdCopy)
+        Click(f.cmdSave)
         Assert.Equal({"Ort Benennung	GOV Kennung	Bezeichnung GOV	Latitude GOV	Longitude GOV",
                       "Neustadt, Sachsen	NEUSTAJO61XE	Neustadt (deu)	51.3	13.2"}, Lines(Path.Combine(sDir, "GovCheck-Ort_new.tsv")))
     End Sub
@@ -264,7 +240,7 @@ Public Class GovCheckTests
         f.rdbOrt.Checked = True
         f.txtTsvDateiOrt.Text = Path.Combine(sDir, "o.tsv")             ' folder of the result list
         f.txtOrt.Text = "Potsdam"
-        Press(f.cmdStart)
+        Click(f.cmdStart)
         Assert.StartsWith("Orte Typ Referenzdatei """, Status(f))
         Assert.Equal(0, f.lstAus.Items.Count)
     End Sub
@@ -279,16 +255,16 @@ Public Class GovCheckTests
         f.chkTsv.Checked = True
         f.txtTsvDateiOrt.Text = sTsv
         f.chkNextLine.Checked = True
-        Press(f.cmdStart)
+        Click(f.cmdStart)
         Assert.Equal("tsv-Zeile 1: Neustadt, Sachsen", f.lblTsvDat.Text)
         Assert.Equal(2, f.lstAus.Items.Count)
         f.lstAus.SelectedIndex = 1
-        Press(f.cmdCopy)                                                 ' Atlantis has no hits: on to Potsdam
+        Click(f.cmdCopy)                                                 ' Atlantis has no hits: on to Potsdam
         Assert.Equal("tsv-Zeile 3: Potsdam", f.lblTsvDat.Text)
         Assert.Equal({"Potsdam (deu); Poczdam (pol) || Stadt || Brandenburg || POTSDAJO62DJ"}, Items(f.lstAus))
         f.lstAus.SelectedIndex = 0
-        Press(f.cmdCopy)
-        Press(f.cmdSave)
+        Click(f.cmdCopy)
+        Click(f.cmdSave)
         Assert.Equal({"Ort	GOV Kennung	Bezeichnung GOV	Latitude GOV	Longitude GOV",
                       "Neustadt, Sachsen	NEUSTAJO61XE	Neustadt (deu)	51.3	13.2",
                       "Potsdam	POTSDAJO62DJ	Potsdam (deu); Poczdam (pol)	52.4	13.066667"}, Lines(Path.Combine(sDir, "ort_new.tsv")))
@@ -306,24 +282,24 @@ Public Class GovCheckTests
         f.rdbOrt.Checked = True
         f.chkTsv.Checked = True
         f.txtTsvDateiOrt.Text = sTsv
-        Press(f.cmdStart)
-        f.lstAus.SelectedIndex = 0 : Press(f.cmdCopy)
-        f.lstAus.SelectedIndex = 1 : Press(f.cmdCopy)
+        Click(f.cmdStart)
+        f.lstAus.SelectedIndex = 0 : Click(f.cmdCopy)
+        f.lstAus.SelectedIndex = 1 : Click(f.cmdCopy)
         f.lstTsvN.SelectedIndex = 0
-        Press(f.cmdDelLine)
+        Click(f.cmdDelLine)
         Assert.Equal({"Neustadt || NEUSTAJO61XE || Neustadt (deu) || 51.3 || 13.2"}, Items(f.lstTsvN))
         Assert.Equal("1 Zeilen in tsv-neu", f.lblAnzAusN.Text)
 
         Clipboard.SetText("NEUSTAJO61XE")                                ' an id of the hit list: selected
         f.lstAus.SelectedIndex = 0
-        Press(f.cmdClipb)
+        Click(f.cmdClipb)
         Assert.Equal(1, f.lstAus.SelectedIndex)
 
         Clipboard.SetText("BERLINJO62PM")                                ' not in the list: GOV asked, question, Ja -> log
-        Dim sSeen As String = AnswerNachricht(Sub() Press(f.cmdClipb), "Ja")
+        Dim sSeen As String = AnswerNachricht(Sub() Click(f.cmdClipb), "Ja")
         Assert.Contains("GOV Nachrichten - Nicht gefunden: BERLINJO62PM", sSeen)
         Assert.Contains("BERLINJO62PM || Berlin || 52.516667 || 13.4", sSeen)
-        Press(f.cmdSave)
+        Click(f.cmdSave)
         Dim sLog As String = File.ReadAllText(Path.Combine(sDir, "clip_new.log")).Replace(vbCrLf, vbLf)
         Assert.Contains("*** Nicht gefundene GOV Kennungen" & vbLf & "Nicht gefunden: BERLINJO62PM" & vbLf & "Neustadt" & vbLf &
                         "BERLINJO62PM || Berlin || 52.516667 || 13.4" & vbLf, sLog)
@@ -343,12 +319,12 @@ Public Class GovCheckTests
         f.chkTsv.Checked = True
         f.txtTsvDateiPos.Text = sTsv
         f.nudPos.Value = 0.05D
-        Press(f.cmdStart)
-        Press(f.cmdCopy)
-        Press(f.cmdSave)
-        Press(f.cmdEditLog)
-        Press(f.cmdEditTsvPosO)
-        Press(f.cmdEditTsvPosN)
+        Click(f.cmdStart)
+        Click(f.cmdCopy)
+        Click(f.cmdSave)
+        Click(f.cmdEditLog)
+        Click(f.cmdEditTsvPosO)
+        Click(f.cmdEditTsvPosN)
         Dim sEdited As String = Path.Combine(sDir, "edited.txt")
         For i As Integer = 1 To 100
             If File.Exists(sEdited) AndAlso Lines(sEdited).Length = 3 Then Exit For
@@ -357,11 +333,11 @@ Public Class GovCheckTests
         Assert.Equal({"pos.tsv", "pos_new.log", "pos_new.tsv"}, Lines(sEdited).Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s).ToArray)
 
         ' the links go to the system's browser; without one here, the program's error box names the address
-        Press(f.cmdStart)
+        Click(f.cmdStart)
         f.lstTsvN.Items.Add("x") : f.lstTsvN.SelectedIndex = 0
         Dim sBoxes As List(Of String) = Answer(Sub()
                                                    For Each b As Button In {f.cmdBrowse, f.cmdDist, f.cmdOrtName, f.cmdOsm, f.cmdHist}
-                                                       Press(b)
+                                                       Click(b)
                                                    Next
                                                End Sub, DialogResult.OK, DialogResult.OK, DialogResult.OK, DialogResult.OK, DialogResult.OK)
         Dim sAll As String = String.Join(vbLf, sBoxes)
@@ -372,7 +348,7 @@ Public Class GovCheckTests
             Assert.Contains("Process.Start(" & sUrl & ")", sAll)
         Next
 
-        Press(f.cmdHilfe)                                                ' no GovCheck.pdf in the data or program folder
+        Click(f.cmdHilfe)                                                ' no GovCheck.pdf in the data or program folder
         Assert.EndsWith("GovCheck.pdf nicht gefunden", Status(f))
     End Sub
 
@@ -399,16 +375,7 @@ Public Class GovCheckTests
     <Fact>
     Public Sub J7_SettingsSavedByCloseAreLoadedAtStart()
         Directory.CreateDirectory(sIni)
-        Dim sExeDir As String = NewDir()
-        Dim ab As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("govclose"), AssemblyBuilderAccess.Save, sExeDir)
-        Dim tb As TypeBuilder = ab.DefineDynamicModule("govclose", "govclose.exe").DefineType("Driver", TypeAttributes.Public)
-        Dim m As MethodBuilder = tb.DefineMethod("Main", MethodAttributes.Public Or MethodAttributes.Static, Nothing, Type.EmptyTypes)
-        m.GetILGenerator().EmitCall(OpCodes.Call, GetType(GovCheckTests).GetMethod("CloseInChild"), Nothing)
-        m.GetILGenerator().Emit(OpCodes.Ret)
-        tb.CreateType()
-        ab.SetEntryPoint(m, PEFileKinds.WindowApplication)
-        ab.Save("govclose.exe")
-        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(sExeDir, "govclose.exe") & """") With {.UseShellExecute = False}
+        Dim psi As New ProcessStartInfo("mono", """" & ChildExe("govclose", GetType(GovCheckTests).GetMethod("CloseInChild")) & """") With {.UseShellExecute = False}
         psi.EnvironmentVariables("MONO_PATH") = AppDomain.CurrentDomain.BaseDirectory
         psi.EnvironmentVariables("XDG_CONFIG_HOME") = Path.GetDirectoryName(sIni)
         psi.EnvironmentVariables("GOVTEST_ORT") = sDir & "/o.tsv"
@@ -434,10 +401,10 @@ Public Class GovCheckTests
         f.rdbOrt.Checked = True
         f.txtTsvDateiOrt.Text = Path.Combine(sDir, "o.tsv")             ' folder of the result list
         f.txtOrt.Text = "Potsdam"
-        Press(f.cmdStart)                                                ' Potsdam listed; one row copied, not saved
+        Click(f.cmdStart)                                                ' Potsdam listed; one row copied, not saved
         f.lstAus.SelectedIndex = 0
-        Press(f.cmdCopy)
-        Dim sBox As List(Of String) = Answer(Sub() Press(f.cmdClose), DialogResult.Yes)
+        Click(f.cmdCopy)
+        Dim sBox As List(Of String) = Answer(Sub() Click(f.cmdClose), DialogResult.Yes)
         Assert.StartsWith("Datenspeicherung|Es befinden sich noch Daten in Liste tsv-neu", sBox.Single)
         Assert.True(f.Visible)                                           ' Ja: stays open on the list to save
         Assert.Same(f.tabTsvList, f.TabMain.SelectedTab)

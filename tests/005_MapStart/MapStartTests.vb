@@ -72,30 +72,6 @@ Public Class MapStartTests
         lMade.Add(s)
     End Sub
 
-    ''' <summary>Command line (program, arguments) of the process this test host started for sExe, if it is still running 1.5 s later;
-    ''' mono runs a .exe as "mono-sgen exe args".</summary>
-    Private Function Kid(sExe As String) As List(Of String)
-        Dim sMe As String = Process.GetCurrentProcess().Id.ToString
-        For i As Integer = 1 To 100
-            For Each d As String In Directory.GetDirectories("/proc")
-                Try
-                    Dim sStat As String = File.ReadAllText(d & "/stat")
-                    If sStat.Substring(sStat.LastIndexOf(")") + 2).Split(" "c)(1) <> sMe Then Continue For
-                    Dim l As List(Of String) = File.ReadAllText(d & "/cmdline").Split(ChrW(0)).Select(Function(x) x.Replace("\", "/")).ToList()
-                    Dim iPgm As Integer = l.FindIndex(Function(x) x.EndsWith("/" & sExe))
-                    If iPgm < 0 Then Continue For
-                    lKids.Add(CInt(Path.GetFileName(d)))
-                    Threading.Thread.Sleep(1500)                ' came up: still running after its start
-                    If Not File.Exists(d & "/stat") OrElse File.ReadAllText(d & "/stat").Contains(") Z ") Then Return New List(Of String)
-                    Return l.Skip(iPgm).Where(Function(x) x <> "").ToList()
-                Catch ex As Exception
-                End Try
-            Next
-            Threading.Thread.Sleep(50)
-        Next
-        Return New List(Of String)
-    End Function
-
     ''' <summary>Captions of the 20 small buttons, "" for a hidden one.</summary>
     Private Shared Function Shown(f As FrmMapStart) As String()
         Return Enumerable.Range(1, 20).Select(Function(i) CType(f.Controls("cmdSpec" & i), Button)).Select(Function(b) If(b.Visible, b.Text, "")).ToArray()
@@ -104,31 +80,12 @@ Public Class MapStartTests
     ''' <summary>Runs act; every modal window that opens meanwhile goes, in turn, to the next step (no step left: closed).
     ''' Returns "caption|message" of each window.</summary>
     Private Shared Function Drive(act As Action, ParamArray steps() As Action(Of Form)) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim iNext As Integer = 0
-        Dim known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick,
-            Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If f.Modal AndAlso f.Visible AndAlso known.Add(f) Then
-                        Dim fld = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                        seen.Add(f.Text & "|" & If(fld Is Nothing, "", CStr(fld.GetValue(f))))
-                        Dim st As Action(Of Form) = If(iNext < steps.Length, steps(iNext), Sub(x) x.Close())
-                        iNext += 1
-                        f.BeginInvoke(Sub() st(f))
-                        Exit For
-                    End If
-                Next
-            End Sub
-        t.Start()
-        Try
-            act()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
-        Return seen
+        Return ForEachModal(act, False,
+            Function(f, i)
+                Dim st As Action(Of Form) = If(i < steps.Length, steps(i), Sub(x) x.Close())
+                f.BeginInvoke(Sub() st(f))
+                Return BoxText(f)
+            End Function)
     End Function
 
     Private Shared Sub Reply(m As Form, r As DialogResult)
@@ -159,9 +116,9 @@ Public Class MapStartTests
         Assert.True(f.cmdPrepMap.Visible)
         Assert.True(f.cmdModPlac.Visible)
         f.cmdPrepMap.PerformClick()
-        Assert.Equal({sApp & "/PrepMaps.exe"}, Kid("PrepMaps.exe"))
+        Assert.Equal({sApp & "/PrepMaps.exe"}, Kid("PrepMaps.exe", lKids))
         f.cmdModPlac.PerformClick()
-        Assert.Equal({sApp & "/ModPlac.exe"}, Kid("ModPlac.exe"))
+        Assert.Equal({sApp & "/ModPlac.exe"}, Kid("ModPlac.exe", lKids))
     End Sub
 
     <Fact>
@@ -183,9 +140,9 @@ Public Class MapStartTests
         Dim cmdBatch As Button = CType(f.Controls("cmdSpec" & (Array.IndexOf(sShown, "BatchRun") + 1)), Button)
         Assert.Equal(Color.Green, cmdBatch.ForeColor)
         f.cmdSpec1.PerformClick()
-        Assert.Equal({sApp & "/GedShow.exe", sGed}, Kid("GedShow.exe"))
+        Assert.Equal({sApp & "/GedShow.exe", sGed}, Kid("GedShow.exe", lKids))
         cmdBatch.PerformClick()
-        Assert.Equal({sApp & "/BatchRun.exe"}, Kid("BatchRun.exe"))
+        Assert.Equal({sApp & "/BatchRun.exe"}, Kid("BatchRun.exe", lKids))
     End Sub
 
     <Fact>
@@ -260,10 +217,10 @@ Public Class MapStartTests
         Dim ex As Exception = Nothing
         seen = Drive(Sub() ex = Record.Exception(Sub() f.cmdHilfe.PerformClick()))
         Assert.Empty(seen)
-        Assert.True(TypeOf ex Is ComponentModel.Win32Exception OrElse Kid("map-help.pdf").Count > 0)
+        Assert.True(TypeOf ex Is ComponentModel.Win32Exception OrElse Kid("map-help.pdf", lKids).Count > 0)
 
         seen = Drive(Sub() f.cmdHome.PerformClick())
-        Assert.True(If(seen.FirstOrDefault, "").StartsWith("Info ") AndAlso seen(0).Contains("|!Browser-") OrElse Kid("127.0.0.1:8765/").Count > 0)
+        Assert.True(If(seen.FirstOrDefault, "").StartsWith("Info ") AndAlso seen(0).Contains("|!Browser-") OrElse Kid("127.0.0.1:8765/", lKids).Count > 0)
 
         seen = Drive(Sub() f.cmdInfo.PerformClick())
         Assert.Equal({"Map Ordner + Lizenzen|Programmordner:" & vbCrLf & sApp & vbCrLf & "Datenordner:" & vbCrLf & FrmMapStart.sMapIniDir & vbCrLf & "Keine Lizenz gefunden"}, seen)

@@ -1,9 +1,7 @@
 Imports System.IO
-Imports System.Reflection
-Imports System.Text
 
 ' Test data and helpers for 006_ModPlac: a small UTF-8 GEDCOM, the 7-column reference table, the settings files,
-' the main form's default instance opened with its Load run, the program's file dialog answered with a path.
+' the main form's default instance opened with its Load run (file dialog, stand-in tools, child runs: tests/Common/Programs.vb).
 Public Class ModPlacHelp
 
     ''' <summary>Header of the reference table: [FormDataP] 2= of map-de.lng.</summary>
@@ -25,22 +23,16 @@ Public Class ModPlacHelp
         "",
         "Potsdam" & vbTab & "Potsdam, Brandenburg" & vbTab & "POTSDAJO62" & vbTab & "N52.4" & vbTab & "E13.1" & vbTab & vbTab}
 
-    ''' <summary>Writes lines as UTF-8 without BOM and returns the path.</summary>
-    Public Shared Function WriteFile(sPath As String, sLines As IEnumerable(Of String)) As String
-        File.WriteAllText(sPath, String.Join(vbLf, sLines) & vbLf, New UTF8Encoding(False))
-        Return sPath
-    End Function
-
     ''' <summary>A data folder with tree.ged and plac.txt, and a config folder (XDG_CONFIG_HOME) whose GedMapPro\ModPlac.ini
     ''' names them with the given flags (Nothing: no ini).</summary>
     Public Shared Function MakeCase(ByRef sDir As String, ByRef sCfg As String, Optional sFlags As String = "11111¤11¤unbekannt") As String
         sDir = NewDir()
         sCfg = NewDir()
         Directory.CreateDirectory(Path.Combine(sCfg, "GedMapPro"))
-        Dim sGed As String = WriteFile(Path.Combine(sDir, "tree.ged"), GedLines)
-        WriteFile(Path.Combine(sDir, "plac.txt"), RefLines)
+        Dim sGed As String = WriteLines(Path.Combine(sDir, "tree.ged"), GedLines)
+        WriteLines(Path.Combine(sDir, "plac.txt"), RefLines)
         If sFlags IsNot Nothing Then
-            WriteFile(Path.Combine(sCfg, "GedMapPro", "ModPlac.ini"), {"// ini¤" & sGed & "¤" & Path.Combine(sDir, "plac.txt") & "¤" & sFlags})
+            WriteLines(Path.Combine(sCfg, "GedMapPro", "ModPlac.ini"), {"// ini¤" & sGed & "¤" & Path.Combine(sDir, "plac.txt") & "¤" & sFlags})
         End If
         Return sGed
     End Function
@@ -55,65 +47,6 @@ Public Class ModPlacHelp
         f.Show()
         Application.DoEvents()
         Return f
-    End Function
-
-    ''' <summary>Runs act; when the program's file dialog dlg opens, types sFile into its name box and clicks its Open button.</summary>
-    Public Shared Sub PickFile(dlg As FileDialog, sFile As String, act As Action)
-        Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-        Dim cmb As ComboBox = CType(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(dlg), ComboBox)
-        Dim cmd As Button = CType(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(dlg), Button)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               If cmb.Visible Then
-                                   t.Stop()
-                                   cmb.Text = sFile
-                                   cmd.PerformClick()
-                               End If
-                           End Sub
-        t.Start()
-        Try
-            act()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
-    End Sub
-
-    ''' <summary>An executable shell script that appends "name arguments" to rec.txt in its folder (a stand-in editor).</summary>
-    Public Shared Function MakeTool(sDir As String, sName As String) As String
-        Dim sPath As String = Path.Combine(sDir, sName)
-        File.WriteAllText(sPath, "#!/bin/sh" & vbLf & "echo """ & sName & " $*"" >> """ & Path.Combine(sDir, "rec.txt") & """" & vbLf)
-        Process.Start("chmod", "+x """ & sPath & """").WaitForExit()
-        Return sPath
-    End Function
-
-    ''' <summary>Waits until rec.txt in sDir holds n lines and returns them.</summary>
-    Public Shared Function Recorded(sDir As String, n As Integer) As String()
-        Dim sRec As String = Path.Combine(sDir, "rec.txt")
-        Dim l As String() = {}
-        For i As Integer = 1 To 100
-            If File.Exists(sRec) Then l = File.ReadAllLines(sRec)
-            If l.Length >= n Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
-        Return l
-    End Function
-
-    ''' <summary>Starts mono with the given program and arguments in sWorkDir, with its own HOME and XDG_CONFIG_HOME; returns the exit code.</summary>
-    Public Shared Function RunMono(sExe As String, sArgs As String, sWorkDir As String, sCfg As String, Optional sMonoPath As String = "") As Integer
-        Dim psi As New ProcessStartInfo("mono", """" & sExe & """ " & sArgs) With {.UseShellExecute = False, .WorkingDirectory = sWorkDir}
-        psi.EnvironmentVariables("HOME") = sCfg
-        psi.EnvironmentVariables("XDG_CONFIG_HOME") = sCfg
-        psi.EnvironmentVariables("MONO_IOMAP") = "all"
-        psi.EnvironmentVariables("LANG") = "de_DE.UTF-8"
-        If sMonoPath <> "" Then psi.EnvironmentVariables("MONO_PATH") = sMonoPath
-        Using p As Process = Process.Start(psi)
-            If Not p.WaitForExit(90000) Then
-                p.Kill()
-                Return -1
-            End If
-            Return p.ExitCode
-        End Using
     End Function
 
 End Class

@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Reflection.Emit
 Imports Xunit
 
 ' 006_ModPlac: one test per job through the main form's default instance (its Load run), the batch run and the
@@ -116,20 +115,7 @@ Public Class ModPlacTests
     Public Sub Close_SavesSettings()
         Dim sDir As String = "", sCfg As String = ""
         Dim sGed As String = MakeCase(sDir, sCfg, "10110¤01¤")
-        Dim sBin As String = NewDir()
-        Dim ab As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("ModPlacClose"), AssemblyBuilderAccess.Save, sBin)
-        Dim mb As ModuleBuilder = ab.DefineDynamicModule("ModPlacClose", "ModPlacClose.exe")
-        Dim tb As TypeBuilder = mb.DefineType("Start", TypeAttributes.Public)
-        Dim mMain As MethodBuilder = tb.DefineMethod("Main", MethodAttributes.Public Or MethodAttributes.Static, GetType(Void), Type.EmptyTypes)
-        mMain.GetILGenerator().Emit(OpCodes.Call, GetType(ModPlacChild).GetMethod("CloseRun"))
-        mMain.GetILGenerator().Emit(OpCodes.Ret)
-        tb.CreateType()
-        ab.SetEntryPoint(mMain, PEFileKinds.WindowApplication)
-        ab.Save("ModPlacClose.exe")
-        Directory.CreateDirectory(Path.Combine(sBin, "lng"))
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "lng", "map-de.lng"), Path.Combine(sBin, "lng", "map-de.lng"))
-
-        Assert.Equal(0, RunMono(Path.Combine(sBin, "ModPlacClose.exe"), "", sDir, sCfg, AppDomain.CurrentDomain.BaseDirectory))
+        Assert.Equal(0, RunMono(ChildExe("ModPlacClose", GetType(ModPlacChild).GetMethod("CloseRun"), True), "", sDir, sCfg, sCfg, AppDomain.CurrentDomain.BaseDirectory))
         Assert.Equal({"// ini-Datei von ModPlac, Version 2.0.0¤" & sGed & "¤" & Path.Combine(sDir, "plac.txt") & "¤10100¤11¤irgendwo;unbekannt"},
                      File.ReadAllLines(Path.Combine(sCfg, "GedMapPro", "ModPlac.ini")))
     End Sub
@@ -156,7 +142,7 @@ Public Class ModPlacTests
                          Recorded(sTool, 5).Skip(3).OrderBy(Function(s) s))
             ' GedShow.exe is looked for in the program folder, which a "<folder>\" argument sets.
             GetType(ModPlac.FrmModPlac).GetField("sAppDir", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, sTool)
-            GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.cmdEditGed, {New MouseEventArgs(MouseButtons.Right, 1, 2, 2, 0)})
+            RaiseOn(f.cmdEditGed, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 2, 2, 0))
             Assert.Equal("GedShow.exe " & sGed, Recorded(sTool, 6)(5))
 
             Dim sSeen As List(Of String) = Answer(Sub() f.cmdEditCsv.PerformClick())
@@ -196,8 +182,8 @@ Public Class ModPlacTests
     Public Sub BatchRun_ConvertsWithIniAndEnds()
         Dim sDir As String = "", sCfg As String = ""
         Dim sGed As String = MakeCase(sDir, sCfg, Nothing)
-        WriteFile(Path.Combine(sDir, "job.ini"), {"// ini¤" & sGed & "¤" & Path.Combine(sDir, "plac.txt") & "¤00000¤10¤"})
-        Assert.Equal(0, RunMono(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ModPlac.exe"), """job.ini"" /q", sDir, sCfg))
+        WriteLines(Path.Combine(sDir, "job.ini"), {"// ini¤" & sGed & "¤" & Path.Combine(sDir, "plac.txt") & "¤00000¤10¤"})
+        Assert.Equal(0, RunMono(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ModPlac.exe"), """job.ini"" /q", sDir, sCfg, sCfg))
         Assert.Contains("3 _GOV BERLINJO62PM", File.ReadAllLines(Path.Combine(sDir, "tree_mpl.ged")))
         Assert.Equal(3, File.ReadAllLines(Path.Combine(sDir, "tree_mpl.csv")).Length)
         Assert.Contains("Listeneinträge:", File.ReadAllText(Path.Combine(sDir, "tree_mpl-de.log")))
@@ -209,15 +195,15 @@ Public Class ModPlacTests
     Public Sub Refused_NotUtf8_WrongHeader()
         Dim sDir As String = "", sCfg As String = ""
         Dim sGed As String = MakeCase(sDir, sCfg)
-        WriteFile(sGed, GedLines.Select(Function(s) If(s = "1 CHAR UTF-8", "1 CHAR ANSEL", s)))
+        WriteLines(sGed, GedLines.Select(Function(s) If(s = "1 CHAR UTF-8", "1 CHAR ANSEL", s)))
         Dim f As ModPlac.FrmModPlac = OpenForm(sCfg)
         Try
             f.cmdStart.PerformClick()
             Assert.StartsWith("Die ged-Datei muss utf-8 kodiert sein", Status(f))
             Assert.False(File.Exists(Path.Combine(sDir, "tree_mpl.ged")))
 
-            WriteFile(sGed, GedLines)
-            Dim sBad As String = WriteFile(Path.Combine(sDir, "bad.txt"), {"PLAC_alt" & vbTab & "PLAC_neu" & vbTab & "_GOV" & vbTab & "LATI" & vbTab & "LONG" & vbTab & "x", RefLines(1)})
+            WriteLines(sGed, GedLines)
+            Dim sBad As String = WriteLines(Path.Combine(sDir, "bad.txt"), {"PLAC_alt" & vbTab & "PLAC_neu" & vbTab & "_GOV" & vbTab & "LATI" & vbTab & "LONG" & vbTab & "x", RefLines(1)})
             PickFile(f.fileLade, sBad, Sub() f.cmdRefLadeP.PerformClick())
             Dim sSeen As List(Of String) = Answer(Sub() f.cmdStart.PerformClick())
             Assert.Single(sSeen)

@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Reflection
-Imports System.Reflection.Emit
 Imports System.Text
 Imports Xunit
 Imports PrepMaps
@@ -49,11 +47,6 @@ Public Class PrepMapsTests
     End Sub
 
 #Region "Helpers"
-
-    Private Shared Function WriteLines(sPath As String, sLines As IEnumerable(Of String), Optional enc As Encoding = Nothing) As String
-        File.WriteAllText(sPath, String.Join(vbLf, sLines) & vbLf, If(enc, New UTF8Encoding(False)))
-        Return sPath
-    End Function
 
     ''' <summary>A control file (.mmsd) as the program writes it; each "Key=Value" replaces the default line of that key.</summary>
     Private Function Mmsd(sName As String, ParamArray sSet() As String) As String
@@ -108,112 +101,6 @@ Public Class PrepMapsTests
 
     Private Function TsvFiles() As String()
         Return Directory.GetFiles(sDir, "*.tsv").Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s).ToArray
-    End Function
-
-    ''' <summary>Runs act; the program's file dialog dlg gets sFile typed into its name box and its Open/Save button clicked.</summary>
-    Private Shared Sub PickFile(dlg As FileDialog, sFile As String, act As Action)
-        Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-        Dim cmb As ComboBox = CType(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(dlg), ComboBox)
-        Dim cmd As Button = CType(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(dlg), Button)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               If cmb.Visible Then
-                                   t.Stop()
-                                   cmb.Text = sFile
-                                   cmd.PerformClick()
-                               End If
-                           End Sub
-        t.Start()
-        Try
-            act()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
-    End Sub
-
-    ''' <summary>An executable shell script that appends "name arguments" to rec.txt in sDirTool (a stand-in editor or browser).</summary>
-    Private Shared Function Tool(sDirTool As String, sName As String) As String
-        Dim sPath As String = Path.Combine(sDirTool, sName)
-        File.WriteAllText(sPath, "#!/bin/sh" & vbLf & "echo """ & sName & " $*"" >> """ & Path.Combine(sDirTool, "rec.txt") & """" & vbLf)
-        Process.Start("chmod", "+x """ & sPath & """").WaitForExit()
-        Return sPath
-    End Function
-
-    Private Shared Function Recorded(sDirTool As String, n As Integer) As String()
-        Dim sRec As String = Path.Combine(sDirTool, "rec.txt")
-        Dim l As String() = {}
-        For i As Integer = 1 To 100
-            If File.Exists(sRec) Then l = File.ReadAllLines(sRec)
-            If l.Length >= n Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
-        Return l
-    End Function
-
-    ''' <summary>Runs mono with sExe and sArgs in the data folder, with its own HOME and the test's settings folder; returns the exit code.</summary>
-    Private Function RunMono(sExe As String, sArgs As String, Optional sMonoPath As String = "") As Integer
-        Dim psi As New ProcessStartInfo("mono", """" & sExe & """ " & sArgs) With {.UseShellExecute = False, .WorkingDirectory = sDir}
-        psi.EnvironmentVariables("HOME") = NewDir()
-        psi.EnvironmentVariables("XDG_CONFIG_HOME") = sCfg
-        psi.EnvironmentVariables("MONO_IOMAP") = "all"
-        psi.EnvironmentVariables("LANG") = "de_DE.UTF-8"
-        If sMonoPath <> "" Then psi.EnvironmentVariables("MONO_PATH") = sMonoPath
-        Using p As Process = Process.Start(psi)
-            If Not p.WaitForExit(90000) Then
-                p.Kill()
-                Return -1
-            End If
-            Return p.ExitCode
-        End Using
-    End Function
-
-    ''' <summary>Like Answer, but only for message boxes (file dialogs are left to PickFile).</summary>
-    Private Shared Function Boxes(act As Action, ParamArray results() As DialogResult) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick,
-            Sub()
-                For Each m As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If m.Modal AndAlso m.Visible AndAlso m.GetType().Name.Contains("MessageBox") AndAlso known.Add(m) Then
-                        Dim fld = m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                        seen.Add(m.Text & "|" & CStr(fld.GetValue(m)))
-                        m.DialogResult = If(seen.Count <= results.Length, results(seen.Count - 1), DialogResult.OK)
-                        m.Close()
-                        Exit For
-                    End If
-                Next
-            End Sub
-        t.Start()
-        Try
-            act()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
-        Return seen
-    End Function
-
-    ''' <summary>Arguments of the process that this test host started for sExe (found in /proc); the process is then ended.</summary>
-    Private Shared Function Kid(sExe As String) As List(Of String)
-        Dim sMe As String = Process.GetCurrentProcess().Id.ToString
-        For i As Integer = 1 To 100
-            For Each d As String In Directory.GetDirectories("/proc")
-                Try
-                    Dim sStat As String = File.ReadAllText(d & "/stat")
-                    If sStat.Substring(sStat.LastIndexOf(")") + 2).Split(" "c)(1) <> sMe Then Continue For
-                    Dim l As List(Of String) = File.ReadAllText(d & "/cmdline").Split(ChrW(0)).Select(Function(x) x.Replace("\", "/")).ToList()
-                    Dim iPgm As Integer = l.FindIndex(Function(x) x.EndsWith("/" & sExe))
-                    If iPgm < 0 Then Continue For
-                    Process.GetProcessById(CInt(Path.GetFileName(d))).Kill()
-                    Return l.Skip(iPgm + 1).Where(Function(x) x <> "").ToList()
-                Catch ex As Exception
-                End Try
-            Next
-            Threading.Thread.Sleep(50)
-        Next
-        Return New List(Of String)
     End Function
 
     ''' <summary>Opens the form with the control file (recent list) and clicks Start, answering the confirmation with Yes.</summary>
@@ -275,7 +162,7 @@ Public Class PrepMapsTests
         WriteLines(sGed, GedLines)
         Mmsd("group.mmsd", "SuchOpt=0101", "SuchTxt=¤¤Köln¤1840-1860")
 
-        Assert.Equal(0, RunMono(Path.Combine(sApp, "PrepMaps.exe"), """" & Path.Combine(sDir, "group.mmsd") & """ /q"))
+        Assert.Equal(0, RunMono(Path.Combine(sApp, "PrepMaps.exe"), """" & Path.Combine(sDir, "group.mmsd") & """ /q", sDir, NewDir(), sCfg))
 
         Assert.Equal({"tree_pmon-de.tsv"}, TsvFiles())
         Dim l As List(Of String) = Tsv("on-de")
@@ -295,7 +182,7 @@ Public Class PrepMapsTests
         Assert.True(f.cmdStart.Enabled)
 
         f.chkNachk.Checked = True
-        Dim seen As List(Of String) = Boxes(Sub() f.cmbMmsdDatei.SelectedIndex = 1, DialogResult.No)
+        Dim seen As List(Of String) = Answer(Sub() f.cmbMmsdDatei.SelectedIndex = 1, True, DialogResult.No)
         Assert.Equal({"Speichern mmsd-Datei|Die mmsd-Datei wurde geändert." & vbCrLf & "Sollen die Änderungen gespeichert werden?"}, seen)
         Assert.True(f.rdbGroup.Checked)
         Assert.Equal("Köln|1840-1860", f.txtPlac.Text & "|" & f.txtDate.Text)
@@ -306,7 +193,7 @@ Public Class PrepMapsTests
         Assert.True(f.rdbIndi.Checked)
 
         Dim sIn As String = Path.Combine(sApp, "x.mmsd")
-        seen = Boxes(Sub() PickFile(f.fileSave, sIn, Sub() f.cmdMmsdSpeicher.PerformClick()))
+        seen = Answer(Sub() PickFile(f.fileSave, sIn, Sub() f.cmdMmsdSpeicher.PerformClick()), True)
         Assert.Equal({"Speichern|Die Datei darf nicht im Programmordner gespeichert werden." & vbCrLf & "Bitte einen anderen Ordner wählen."}, seen)
         Assert.False(File.Exists(sIn))
 
@@ -328,20 +215,7 @@ Public Class PrepMapsTests
         Dim sA As String = Mmsd("a.mmsd")
         Dim sB As String = Mmsd("b.mmsd", "SuchOpt=1001")
         WriteLines(Path.Combine(sIni, "PrepMaps.ini"), {sA & ";" & sB})
-        Dim sBin As String = NewDir()
-        Dim ab As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("PrepMapsClose"), AssemblyBuilderAccess.Save, sBin)
-        Dim mb As ModuleBuilder = ab.DefineDynamicModule("PrepMapsClose", "PrepMapsClose.exe")
-        Dim tb As TypeBuilder = mb.DefineType("Start", TypeAttributes.Public)
-        Dim mMain As MethodBuilder = tb.DefineMethod("Main", MethodAttributes.Public Or MethodAttributes.Static, GetType(Void), Type.EmptyTypes)
-        mMain.GetILGenerator().Emit(OpCodes.Call, GetType(PrepMapsChild).GetMethod("CloseRun"))
-        mMain.GetILGenerator().Emit(OpCodes.Ret)
-        tb.CreateType()
-        ab.SetEntryPoint(mMain, PEFileKinds.WindowApplication)
-        ab.Save("PrepMapsClose.exe")
-        Directory.CreateDirectory(Path.Combine(sBin, "lng"))
-        File.Copy(Path.Combine(sApp, "lng", "map-de.lng"), Path.Combine(sBin, "lng", "map-de.lng"))
-
-        Assert.Equal(0, RunMono(Path.Combine(sBin, "PrepMapsClose.exe"), "", sApp))
+        Assert.Equal(0, RunMono(ChildExe("PrepMapsClose", GetType(PrepMapsChild).GetMethod("CloseRun"), True), "", sDir, NewDir(), sCfg, sApp))
 
         Assert.Equal({"Speichern mmsd-Datei|Die mmsd-Datei wurde geändert." & vbLf & "Sollen die Änderungen gespeichert werden?"},
                      File.ReadAllText(Path.Combine(sCfg, "seen.txt")).Replace(vbCr, "").Split(New String() {vbLf & "##" & vbLf}, StringSplitOptions.RemoveEmptyEntries))
@@ -391,23 +265,23 @@ Public Class PrepMapsTests
     <Fact>
     Public Sub LinkTest_OpensAddressAndKeepsAnswer()
         Dim sTool As String = NewDir()
-        Tool(sTool, "browser")
+        MakeTool(sTool, "browser")
         Dim f As FrmPrepMaps = Start()
         f.cmbDb.SelectedIndex = 1
         f.chkLinkName.Checked = True
         f.txtLinkOfb.Text = "musterort"
-        Dim seen As List(Of String) = Boxes(Sub() f.cmdLinkTest.PerformClick())
+        Dim seen As List(Of String) = Answer(Sub() f.cmdLinkTest.PerformClick(), True)
         Assert.StartsWith("Info über Ausnahmefehler / Datei Fehler|Fehlernachricht in Modul [ Browser ] bei" & vbCrLf & """Process.Start(https://ofb.genealogy.net/musterort/)"":", seen.Single)
         Assert.Equal(Color.Pink, f.txtLinkOfb.BackColor)
 
         f.cmbDb.SelectedIndex = 4
         f.txtLinkUrl.Text = sTool
         f.txtStbKenn.Text = "/browser/"
-        seen = Boxes(Sub() f.cmdLinkTest.PerformClick(), DialogResult.Yes)
+        seen = Answer(Sub() f.cmdLinkTest.PerformClick(), True, DialogResult.Yes)
         Assert.Equal({"Link-Test|Die Adresse" & vbCrLf & sTool & "/browser" & vbCrLf & "wurde im Browser geöffnet." & vbCrLf & "Wurde die richtige Seite angezeigt?"}, seen)
         Assert.Equal({"browser "}, Recorded(sTool, 1))
         Assert.Equal(SystemColors.Window, f.txtLinkUrl.BackColor)
-        Boxes(Sub() f.cmdLinkTest.PerformClick(), DialogResult.No)
+        Answer(Sub() f.cmdLinkTest.PerformClick(), True, DialogResult.No)
         Assert.Equal(Color.Pink, f.txtLinkUrl.BackColor)
     End Sub
 
@@ -416,7 +290,7 @@ Public Class PrepMapsTests
     <Fact>
     Public Sub EditButtons_OpenFilesInEditors()
         Dim sTool As String = NewDir()
-        WriteLines(Path.Combine(sIni, "MapSetting.ini"), {Tool(sTool, "ged.sh") & ";;" & Tool(sTool, "log.sh") & ";10;"})
+        WriteLines(Path.Combine(sIni, "MapSetting.ini"), {MakeTool(sTool, "ged.sh") & ";;" & MakeTool(sTool, "log.sh") & ";10;"})
         WriteLines(sGed, GedLines)
         Dim sLog As String = WriteLines(Path.Combine(sDir, "tree_pm.log"), {"log"})
         Dim sTsv As String = WriteLines(Path.Combine(sDir, "tree_pmov-de.tsv"), {"tsv"})
@@ -433,8 +307,8 @@ Public Class PrepMapsTests
             Process.Start("chmod", "+x """ & sShow & """").WaitForExit()
             lMade.Add(sShow)
         End If
-        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.cmdEditGed, {New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)})
-        Assert.Equal({sGed}, Kid("GedShow.exe"))
+        RaiseOn(f.cmdEditGed, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+        Assert.Equal({sGed}, Kid("GedShow.exe").Skip(1))
     End Sub
 
     ' Rule: places without their own coordinates take them (and the GOV id) from the place records, from one kind only:
@@ -527,8 +401,7 @@ Public Module PrepMapsChild
             Sub()
                 For Each m As Form In Application.OpenForms.Cast(Of Form)().ToList()
                     If m.Modal AndAlso m.Visible AndAlso m.GetType().Name.Contains("MessageBox") Then
-                        Dim fld = m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                        File.AppendAllText(sSeen, m.Text & "|" & CStr(fld.GetValue(m)) & vbLf & "##" & vbLf)
+                        File.AppendAllText(sSeen, BoxText(m) & vbLf & "##" & vbLf)
                         m.DialogResult = DialogResult.No
                         m.Close()
                     End If
