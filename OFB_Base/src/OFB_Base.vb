@@ -273,9 +273,9 @@ Namespace OFB_Base
         Public Shared Sub GetDateTexte(ByVal bo1 As Boolean, ByRef sDatVG() As String, ByRef sMonG() As String, ByRef bDatVG() As Integer,
                                        ByRef bMonG() As Integer, ByRef iDatV2And() As Integer, ByRef iDatV2To() As Integer,
                                        Optional ByVal bo2 As Boolean = True)
-            sMonG = {"JAN", "FEB", "MAR", "APR", "MAY", "JUN", "JUL", "AUG", "SEP", "OCT", "NOV", "DEC", "MRZ", "MÄR", "MAI", "OKT", "DEZ"}
+            sMonG = CType(sMon.Clone, String())
             bMonG = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 3, 3, 5, 10, 12}
-            sDatVG = {"ABT", "CAL", "EST", "INT", "BEF", "AFT", "BET", "AND", "FROM", "TO"}
+            sDatVG = CType(sQual.Clone, String())
             bDatVG = {1, 1, 1, 1, 2, 3, 4, 5, 3, 2}
             iDatV2And = {-1, -1, -1, -1, -1, -1, 7, -1, -1, -1}
             iDatV2To = {-1, -1, -1, -1, -1, -1, -1, -1, 9, -1}
