@@ -388,21 +388,21 @@ Partial Public Class FrmAddIndiTags
         boNoRefO = boStO AndAlso chkNoRefO.Checked
         boIncompObje = boStO AndAlso chkIncompObje.Checked
         boNoObje = boStO AndAlso chkNoObje.Checked
-        ' The media path is compared in lower case and always ends in a backslash. An empty folder
+        ' The media path keeps the case it was given and always ends in a backslash. An empty folder
         ' becomes "\".
-        sMedPath = txtMedienVerz.Text.ToLower
+        sMedPath = txtMedienVerz.Text
         If Not sMedPath.EndsWith("\") Then sMedPath &= "\"
     End Sub
 
     Private Sub GedFileInit()
 
-        ' Every ".ged" in the lower-cased full path is replaced, folder names included. Example:
-        ' "C:\Data\Family.GED" gives "c:\data\family_adt.ged".
-        sGedFiNaN = sGedFiNaO.ToLower.Replace(".ged", "_adt.ged")
-        sFiLog = sGedFiNaO.ToLower.Replace(".ged", "_adt.log")
+        ' Every ".ged" in the full path, in any case, is replaced, folder names included. Example:
+        ' "C:\Data\Family.GED" gives "C:\Data\Family_adt.ged".
+        sGedFiNaN = Regex.Replace(sGedFiNaO, "\.ged", "_adt.ged", RegexOptions.IgnoreCase)
+        sFiLog = Regex.Replace(sGedFiNaO, "\.ged", "_adt.log", RegexOptions.IgnoreCase)
         ' Example: "family_adt.log" becomes "family_adt_en.log".
         sFiLogE = sFiLog.Replace(".log", "_en.log")
-        sFiCsv = sGedFiNaO.ToLower.Replace(".ged", "_adt.csv")
+        sFiCsv = Regex.Replace(sGedFiNaO, "\.ged", "_adt.csv", RegexOptions.IgnoreCase)
         lblGedFileNew.Text = sGedFiNaN
         cmdStart.Enabled = True
     End Sub

@@ -293,13 +293,13 @@ Public Class FrmFind3Gen
     End Sub
 
     Private Sub GedFileInit()
-        ' Lowercasing lets ".GED" match the Replace calls, so "c:\fam\tree.ged" gives
-        ' tree_f3g.log, tree_f3g.tsv and tree_f3g.txt in the same folder.
-        sGedFile = txtGedDatei.Text.ToLower
-        sFiLog = sGedFile.Replace(".ged", "_f3g.log")
-        lblTsvFile.Text = sGedFile.Replace(".ged", "_f3g.tsv")
+        ' The Replace calls ignore case, so "c:\Fam\Tree.GED" gives Tree_f3g.log, Tree_f3g.tsv and
+        ' Tree_f3g.txt in the same folder.
+        sGedFile = txtGedDatei.Text
+        sFiLog = Regex.Replace(sGedFile, "\.ged", "_f3g.log", RegexOptions.IgnoreCase)
+        lblTsvFile.Text = Regex.Replace(sGedFile, "\.ged", "_f3g.tsv", RegexOptions.IgnoreCase)
         sTsvFile = lblTsvFile.Text
-        lblTxtFile.Text = sGedFile.Replace(".ged", "_f3g.txt")
+        lblTxtFile.Text = Regex.Replace(sGedFile, "\.ged", "_f3g.txt", RegexOptions.IgnoreCase)
         sTxtFile = lblTxtFile.Text
 
         cmdStart.Enabled = True
@@ -657,12 +657,12 @@ Lesezeile_verarb:
     ''' Completes the read data: the sorted id index (aInRso, iIndi) for FindIndexOf; per person the
     ''' ";"-joined record indices of the parents (sDaI(6), from the first FAMC family, at most 2) and
     ''' of the grandparents (sDaI(7), each counted once, at most 4); the texts of parents (sDaI(8)) and
-    ''' partners (sDaI(9)); boDaI(2) "lebend" by the criteria of lMs(10) and boDaI(3) = gestorben.
+    ''' partners (sDaI(9), each once); boDaI(2) "lebend" by the criteria of lMs(10) and boDaI(3) = gestorben.
     ''' FAM members not found go to aErrP as "family;person".
     ''' </summary>
     Private Sub CompleteData()
         Dim iB As Integer, iFa As Integer, iC As Integer, iX As Integer
-        Dim aPar As New List(Of Integer), aChi As New List(Of Integer)
+        Dim aPar As New List(Of Integer), aChi As New List(Of Integer), aPartners As New HashSet(Of String)
         Dim PersName = Function(i As Integer) sDaI(1, i) & ", " & sDaI(0, i)
         Dim SplitRefs = Function(sRefs As String, c As Char) sRefs.Split(New Char() {c}, StringSplitOptions.RemoveEmptyEntries)
 
@@ -690,7 +690,7 @@ Lesezeile_verarb:
             Next iC
             For Each iB In aPar                                         ' Partner
                 For Each iC In aPar
-                    If iC <> iB Then sDaI(9, iB) &= IIf(sDaI(9, iB) = "", "", "; ") & PersName(iC)
+                    If iC <> iB AndAlso aPartners.Add(iB & ";" & iC) Then sDaI(9, iB) &= IIf(sDaI(9, iB) = "", "", "; ") & PersName(iC)
                 Next
             Next
             ' Parents come from the child's first family: a family listed in aFamC for this child

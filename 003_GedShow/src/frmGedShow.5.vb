@@ -353,9 +353,9 @@ Partial Public Class frmGedShow
         ' cListed must be one of I, F, N, S, O, L or R here. For any other letter IndexOf returns
         ' -1 and the array lookup throws.
         Dim sTyp As String = (New String() {"INDI", "FAM", "NOTE/SNOTE", "SOUR", "OBJE", "_LOC", "REPO"})("IFNSOLR".IndexOf(cListed))
-        ' The whole path is lowercased, then ".ged" is replaced. For example, "c:\data\tree.ged"
-        ' listed as _LOC becomes "c:\data\tree_show_loc.txt".
-        Dim sDstX As String = txtGedDatei.Text.ToLower.Replace(".ged", "_show_" & sTyp.Split("/"c)(0).ToLower.Trim("_"c) & ".txt")
+        ' ".ged" is replaced in any case. For example, "c:\Data\Tree.GED" listed as _LOC becomes
+        ' "c:\Data\Tree_show_loc.txt".
+        Dim sDstX As String = Regex.Replace(txtGedDatei.Text, "\.ged", "_show_" & sTyp.Split("/"c)(0).ToLower.Trim("_"c) & ".txt", RegexOptions.IgnoreCase)
         ' Written with the encoding chosen in Start from CheckAndConvert2Utf8N.
         Dim sw As StreamWriter = Base.FileOpen4Write(sDstX, boUtf8)
         sw.WriteLine(lMs(52) & Now()) 'erstellt am / mit 

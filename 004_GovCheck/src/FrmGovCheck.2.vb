@@ -126,13 +126,13 @@ Partial Public Class FrmGovCheck
     End Sub
     Private Sub InitTsvFile()
         Select Case bTyp
-            Case 2 : sTsvFileO = txtTsvDateiAbg.Text.ToLower
-            Case 3 : sTsvFileO = txtTsvDateiPos.Text.ToLower
-            Case 4 : sTsvFileO = txtTsvDateiOrt.Text.ToLower
+            Case 2 : sTsvFileO = txtTsvDateiAbg.Text
+            Case 3 : sTsvFileO = txtTsvDateiPos.Text
+            Case 4 : sTsvFileO = txtTsvDateiOrt.Text
         End Select
-        ' Lower-casing above lets ".TSV" match. For example "d:\a\orte.tsv" gives "orte_new.tsv",
-        ' log "orte_new.log" and backup "orte_new-1.tsv".
-        sTsvFileN = sTsvFileO.Replace(".tsv", "_new.tsv")
+        ' ".TSV" matches too. For example "d:\a\Orte.TSV" gives "Orte_new.tsv",
+        ' log "Orte_new.log" and backup "Orte_new-1.tsv".
+        sTsvFileN = Regex.Replace(sTsvFileO, "\.tsv", "_new.tsv", RegexOptions.IgnoreCase)
         Select Case bTyp
             Case 2 : lblTsvFileAbg.Text = sTsvFileN
             ' Without the file option, position and place mode write to a fixed file name in the
@@ -149,11 +149,12 @@ Partial Public Class FrmGovCheck
     End Sub
     Private Function GetTsvPath(sFile As String) As String
         GetTsvPath = ""
-        ' An empty path falls back to C:\_GovCheck\, which is created if it does not exist.
+        ' An empty path falls back to C:\_GovCheck\, which is created if it does not exist (under
+        ' Linux as "C:/_GovCheck/", where the writers' "\" paths lead).
         If sFile.Length > 0 Then GetTsvPath = Path.GetDirectoryName(sFile) & "\"
         If GetTsvPath.Length = 0 Then
             GetTsvPath = "C:\_GovCheck\"
-            If Directory.Exists(GetTsvPath) = False Then Directory.CreateDirectory(GetTsvPath)
+            If Directory.Exists(GetTsvPath) = False Then Directory.CreateDirectory(GetTsvPath.Replace("\"c, Path.DirectorySeparatorChar))
         End If
     End Function
     Private Sub CmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click

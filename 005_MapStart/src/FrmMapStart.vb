@@ -116,9 +116,11 @@ Public Class FrmMapStart
         GetLngData()
         CheckButtons()
 
-        ' Base-Setting einlesen
+        ' Base-Setting einlesen; a count outside the dialog's range shows as the nearest value it allows
+        Dim iDefFiles As Integer = SetFrm.nudDefFiles.Value
         Base.GetBaseSettingMap(sMapIniDir, sAppDir, SetFrm.txtGedTextEdit.Text,
-                          SetFrm.txtLogTextEdit.Text, SetFrm.txtBaseFolder.Text, SetFrm.nudDefFiles.Value, SetFrm.txtUname.Text)
+                          SetFrm.txtLogTextEdit.Text, SetFrm.txtBaseFolder.Text, iDefFiles, SetFrm.txtUname.Text)
+        SetFrm.nudDefFiles.Value = Math.Max(SetFrm.nudDefFiles.Minimum, Math.Min(SetFrm.nudDefFiles.Maximum, iDefFiles))
         sBaseSetOld = SetFrm.PrepSettings()
         sTxt = SetFrm.txtUname.Text
         ' When no user name is set, the text from lMl(11) is appended instead.
@@ -279,8 +281,8 @@ Public Class FrmMapStart
                                     If sSpecName.Length > 1 Then sSpecBut(iCnt, 5) = Chr(34) + sSpecName(1).Trim(Chr(34)) + Chr(34)            ' Option
                                     ' Recording the path keeps the built-in list from adding the
                                     ' same program a second time. The check at the built-in list
-                                    ' is an exact string match.
-                                    aSpecPgmDir.Add(sSpecName(0))                    ' Nur, wenn Start-Ini von GedFind existiert
+                                    ' compares the paths with "/" taken as "\".
+                                    aSpecPgmDir.Add(sSpecName(0).Replace("/"c, "\"c))                    ' Nur, wenn Start-Ini von GedFind existiert
 
                                 End If
                             End If
@@ -295,7 +297,7 @@ Public Class FrmMapStart
             sLinkFile = sAppDir + sSpecButton(iRow, 1)
             ' A built-in program takes the first free slot. It appears only if its exe sits in the
             ' program folder and the user list did not already name that exact path.
-            If IO.File.Exists(sLinkFile) AndAlso aSpecPgmDir.IndexOf(sLinkFile) < 0 Then
+            If IO.File.Exists(sLinkFile) AndAlso aSpecPgmDir.IndexOf(sLinkFile.Replace("/"c, "\"c)) < 0 Then
                 If lTmpVal Then                                           ' Keine weiteren speziellen Programstarts
                     For iCnt = 0 To iMaxSpecPgm
                         If iSpecBut(iCnt) = 0 Then

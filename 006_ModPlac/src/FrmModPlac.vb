@@ -654,10 +654,10 @@ Public Class FrmModPlac
 
     Private Sub GedFileInit()
 
-        ' Example: "D:\Tree.GED" gives "d:\tree_mpl.ged", the logs "d:\tree_mpl-de.log" and
-        ' "d:\tree_mpl-en.log", and the CSV "d:\tree_mpl.csv". The path is lower-cased first, so
+        ' Example: "D:\Tree.GED" gives "D:\Tree_mpl.ged", the logs "D:\Tree_mpl-de.log" and
+        ' "D:\Tree_mpl-en.log", and the CSV "D:\Tree_mpl.csv". The first Replace ignores case, so
         ' ".GED" also matches.
-        sGedFiNaN = sGedFiNaO.ToLower.Replace(".ged", "_mpl.ged")
+        sGedFiNaN = Regex.Replace(sGedFiNaO, "\.ged", "_mpl.ged", RegexOptions.IgnoreCase)
 
         ' sFiLog1 uses the UI language and is always written; sFiLog2 uses the other language and
         ' is written only with chkOut.
@@ -668,7 +668,7 @@ Public Class FrmModPlac
             sFiLog1 = sGedFiNaN.Replace(".ged", "-en.log")
             sFiLog2 = sGedFiNaN.Replace(".ged", "-de.log")
         End If
-        sFiCsv = sGedFiNaO.ToLower.Replace(".ged", "_mpl.csv")
+        sFiCsv = Regex.Replace(sGedFiNaO, "\.ged", "_mpl.csv", RegexOptions.IgnoreCase)
 
         ' Old logs and CSV are deleted when a file is chosen, not when the run starts.
         If IO.File.Exists(sFiLog1) Then Call IO.File.Delete(sFiLog1)

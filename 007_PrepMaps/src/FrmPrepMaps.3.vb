@@ -110,6 +110,7 @@ Partial Public Class FrmPrepMaps
         If sFileDat.ToLower.EndsWith(".ged") AndAlso IO.File.Exists(sFileDat) Then
             Call InitForm()
             txtGedDatei.Text = sFileDat
+            txtGedDatei.BackColor = SystemColors.Control
         End If
         ' Start stays disabled until an existing .ged file is named.
         If IO.File.Exists(txtGedDatei.Text) AndAlso txtGedDatei.Text.ToLower.EndsWith(".ged") Then
@@ -638,14 +639,13 @@ Partial Public Class FrmPrepMaps
         End If
     End Sub
     ''' <summary>
-    ''' The path is lowercased before the log and tsv names are derived, and Replace hits every
-    ''' ".ged" in it. Example: "C:\Data\Tree.GED" gives "c:\data\tree_pm.log" and
-    ''' "c:\data\tree_pm*.tsv".
+    ''' Replace hits every ".ged" in the path, in any case. Example: "C:\Data\Tree.GED" gives
+    ''' "C:\Data\Tree_pm.log" and "C:\Data\Tree_pm*.tsv".
     ''' </summary>
     Private Sub GedFileInit()
-        sGedFile = txtGedDatei.Text.ToLower
-        sFiLog = sGedFile.Replace(".ged", "_pm.log")
-        lblTsvFile.Text = sGedFile.Replace(".ged", "_pm*.tsv")
+        sGedFile = txtGedDatei.Text
+        sFiLog = Regex.Replace(sGedFile, "\.ged", "_pm.log", RegexOptions.IgnoreCase)
+        lblTsvFile.Text = Regex.Replace(sGedFile, "\.ged", "_pm*.tsv", RegexOptions.IgnoreCase)
         cmdStart.Enabled = True
     End Sub
     Private Sub CmdEditGed_Click(sender As Object, e As EventArgs) Handles cmdEditGed.Click

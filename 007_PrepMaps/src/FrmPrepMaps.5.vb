@@ -135,10 +135,8 @@ Mark_End:
                 SelectPerson_VfNk()
                 Prep_iFndI()
                 oFiLog.WriteLine(vbCrLf & IIf(boVorf, lMs(17), lMs(18)) & iAnzSel & lMs(19))
-                If iAnzSel = 0 Then
-                    oFiLog.Close()
-                    Return
-                End If
+                ' An empty pass writes no files; the other pass still runs.
+                If iAnzSel = 0 Then Continue For
                 For iDE As Integer = 0 To 1
                     If boDE(iDE) Then
                         If iDE = 0 Then
@@ -164,7 +162,7 @@ Mark_End:
                                 End If
                                 ' With boOsm, boVorf and boLng all True, "family.ged" becomes
                                 ' "family_pmov-de.tsv".
-                                sTsvFile = sGedFile.Replace(".ged", "_pm" & IIf(boOsm, "o", "g") & IIf(boVorf, "v", "n") & IIf(boLng, "-de", "-en") & ".tsv")
+                                sTsvFile = Regex.Replace(sGedFile, "\.ged", "_pm" & IIf(boOsm, "o", "g") & IIf(boVorf, "v", "n") & IIf(boLng, "-de", "-en") & ".tsv", RegexOptions.IgnoreCase)
                                 Condense_Pers2Plac()
                                 If boErr Then
                                     oFiLog.Close()

@@ -60,7 +60,8 @@ Public Class Find3GenTests
         File.WriteAllText(sGed, "0 HEAD" & vbLf & "1 CHAR UTF-8" & vbLf & String.Join(vbLf, sRecs) & vbLf & "0 TRLR" & vbLf)
     End Sub
 
-    ''' <summary>Every group: 0 (G1 G2 G4 G5; G3 dead), 1a (P1 P2), 1b (P3), 2a (K1), 2b (K2), 2c (K4), 2d (K3); F8 names a missing child.</summary>
+    ''' <summary>Every group: 0 (G1 G2 G4 G5; G3 dead), 1a (P1 P2), 1b (P3), 2a (K1), 2b (K2), 2c (K4), 2d (K3); F8 names a missing child;
+    ''' F9 is a second family record of the couple of F5.</summary>
     Private Sub WriteGroupsGed()
         WriteGed(Per("I1|Gerd /Alt/|80|Musterdorf", "3 _GOV MUSDOFJO30AA"), Per("I2|Gisela /Alt/|78|Musterdorf"),
                  Per("I3|Hans /Bau/|82|Musterdorf", "1 DEAT Y"), Per("I4|Hanna /Bau/|79|Musterdorf"), Per("I5|Ingo /Berg/|81|Musterdorf"),
@@ -68,7 +69,7 @@ Public Class Find3GenTests
                  Per("I9|Paul /Alt/|50|Berlin"), Per("I10|Petra /Bau/|49|Berlin"), Per("I11|Pia /Berg/|48|Bonn"), Per("I12|Peter /Dorn/|47|Bonn"),
                  Per("I13|Karl /Alt/|20|Köln"), Per("I14|Klara /Alt/|19|Köln"), Per("I15|Kai /Dorn/|18|Köln"), Per("I16|Kim /Dorn/|17|Köln"),
                  Fam("F1|I1|I2|I9"), Fam("F2|I3|I4|I10"), Fam("F3|I5|I6|I11"), Fam("F4|I7|I8|I12"),
-                 Fam("F5|I9|I10|I13"), Fam("F6|I9|I11|I14"), Fam("F7|I12|I11|I15"), Fam("F8|I12|I10|I16|I99"))
+                 Fam("F5|I9|I10|I13"), Fam("F6|I9|I11|I14"), Fam("F7|I12|I11|I15"), Fam("F8|I12|I10|I16|I99"), Fam("F9|I9|I10"))
     End Sub
 
     ''' <summary>Grandparent Adam reached through both parents; persons without birth data; old births for the year limits.</summary>

@@ -234,6 +234,25 @@ Public Class GovCheckTests
     End Sub
 
     <Fact>
+    Public Sub J3_TypedPositionWithoutTsvFileIsSavedInTheFallbackFolder()
+        Dim sCwd As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = sDir                              ' C:\_GovCheck\ is made here under Linux
+        Try
+            Dim f As FrmGovCheck = Open()
+            f.rdbPos.Checked = True
+            f.txtPosLati.Text = "52.4"
+            f.txtPosLong.Text = "13.07"
+            f.nudPos.Value = 0.05D
+            Click(f.cmdStart)
+            Click(f.cmdCopy)
+            Click(f.cmdSave)
+            Assert.Equal(2, Lines(Path.Combine(sDir, "C:", "_GovCheck", "GovCheck-Pos_new.tsv")).Length)
+        Finally
+            Environment.CurrentDirectory = sCwd
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J3J4_MissingTypeTableStopsTheStart()
         Dim f As FrmGovCheck = Open()
         File.Delete(Path.Combine(sIni, "GovTypeRef.csv"))

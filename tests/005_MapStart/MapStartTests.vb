@@ -129,13 +129,13 @@ Public Class MapStartTests
         File.WriteAllText(sGed, "0 HEAD" & vbCrLf & "1 CHAR UTF-8" & vbCrLf & "0 TRLR" & vbCrLf)
         File.WriteAllLines(Path.Combine(sIni, "_start-map.txt"), {
             "// eigene Knöpfe",
-            "1;Zeigen;GedShow.exe," & sGed & ";r;B;y",
+            "1;Zeigen;" & sApp & "/GedShow.exe," & sGed & ";r;B;y",
             "3;Leer;;g",
             "4;Fehlt;nicht-da.exe;g"})
         Dim f As FrmMapStart = Start()
 
         Assert.Equal({"Zeigen", "Red", "Yellow", "True"}, {f.cmdSpec1.Text, f.cmdSpec1.ForeColor.Name, f.cmdSpec1.BackColor.Name, f.cmdSpec1.Font.Bold.ToString})
-        Dim sShown() As String = Shown(f)                 ' GedShow, named in the list, gets no second button
+        Dim sShown() As String = Shown(f)                 ' GedShow, named in the list by its full path, gets no second button
         Assert.Equal({"BatchRun", "Zeigen"}, sShown.Where(Function(x) x = "BatchRun" OrElse x = "Zeigen" OrElse x = "GedShow" OrElse x = "Leer" OrElse x = "Fehlt").OrderBy(Function(x) x))
         Dim cmdBatch As Button = CType(f.Controls("cmdSpec" & (Array.IndexOf(sShown, "BatchRun") + 1)), Button)
         Assert.Equal(Color.Green, cmdBatch.ForeColor)
@@ -184,7 +184,19 @@ Public Class MapStartTests
         Assert.Equal(1, seen.Count)                     ' saved, so closing asks nothing
         Assert.Equal("/ed/ged.exe;C:\;;20;Bea", File.ReadAllLines(sSet)(0))
         f.Dispose()
-        Assert.Equal("Gedcom Map Programme  -  Bea", Start().Text)
+        f = Start()
+        Assert.Equal("Gedcom Map Programme  -  Bea", f.Text)
+
+        f.Dispose()
+        File.WriteAllText(sSet, ";;;5;Dora" & vbCrLf)                   ' a count below the dialog's range 10..25
+        f = Start()
+        Assert.Equal("Gedcom Map Programme  -  Dora", f.Text)
+        Drive(Sub() f.cmdSetting.PerformClick(),
+            Sub(s)
+                sShown = CType(s, frmSetting).nudDefFiles.Value.ToString
+                CType(s, frmSetting).cmdSchliessen.PerformClick()
+            End Sub)
+        Assert.Equal("10", sShown)
     End Sub
 
     <Fact>

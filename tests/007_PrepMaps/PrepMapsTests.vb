@@ -4,8 +4,7 @@ Imports Xunit
 Imports PrepMaps
 
 ' 007_PrepMaps: the map-file builder as the program starts it (default instance of FrmPrepMaps, its Load), its jobs
-' and the rules they rest on. Each test has its own data folder (lower-case: the program lower-cases the GEDCOM path)
-' and its own settings folder (XDG_CONFIG_HOME, so the data folder of the program is <it>\GedMapPro).
+' and the rules they rest on. Each test has its own data folder and its own settings folder (XDG_CONFIG_HOME, so the data folder of the program is <it>\GedMapPro).
 Public Class PrepMapsTests
     Implements IDisposable
 
@@ -168,6 +167,15 @@ Public Class PrepMapsTests
         Dim l As List(Of String) = Tsv("on-de")
         Assert.Equal({RowKoeln, "°North and °East|Bonn|50.7333|7.1||""Müller, 1850-1910, 1x ""|1||", RowAachen}, l.Skip(1).ToArray)
         Assert.Contains("Auswahl mit Nachkommen: 2 Personen mit Ort und Datum", File.ReadAllText(Path.Combine(sDir, "tree_pm.log")))
+    End Sub
+
+    ' Job 1, with a .ged argument: PrepMaps.exe "<x>.ged" takes up the file, and Start (a start person chosen) writes the map
+    ' files (child process: the arguments are the program's own).
+    <Fact>
+    Public Sub GedArgument_StartWritesMapFiles()
+        WriteLines(sGed, GedLines)
+        Assert.Equal(0, RunMono(ChildExe("PrepMapsGed", GetType(PrepMapsChild).GetMethod("GedArgRun"), True), """" & sGed & """", sDir, NewDir(), sCfg, sApp))
+        Assert.Equal({"tree_pmov-de.tsv"}, TsvFiles())
     End Sub
 
     ' Job 2: control files through the recent list, the dialog and saving; a change is asked about before switching;
@@ -333,7 +341,7 @@ Public Class PrepMapsTests
     End Sub
 
     ' Rule: no map file without people to map: a group with nobody born there in those years stops after the search;
-    ' a start person without coordinates (and no mapped ancestors) stops after the ancestor pass.
+    ' a start person without coordinates (and no mapped ancestors) gets no ancestor files, but the descendant pass runs.
     <Fact>
     Public Sub Selection_WithoutMappablePeople_WritesNoFiles()
         WriteLines(sGed, GedLines)
@@ -344,6 +352,13 @@ Public Class PrepMapsTests
         f = RunStart("SuchTxt=@I4@¤¤¤")
         Assert.Empty(TsvFiles())
         Assert.Contains("Auswahl mit Vorfahren: 0 Personen mit Ort und Datum", File.ReadAllText(Path.Combine(sDir, "tree_pm.log")))
+        f.Close()
+
+        WriteLines(sGed, GedLines.Take(GedLines.Length - 1).Concat({"0 @F2@ FAM", "1 HUSB @I4@", "1 CHIL @I3@", "0 TRLR"}))
+        f = RunStart("SuchOpt=1011", "SuchTxt=@I4@¤¤¤")
+        Assert.Equal({"tree_pmon-de.tsv"}, TsvFiles())
+        Assert.Equal({RowAachen}, Tsv("on-de").Skip(1).ToArray)
+        Assert.StartsWith("Karten-Dateien erstellt - 1 -", Status(f))
     End Sub
 
     ' Rule: the links per database type (cmbDb): surnames link to the person page, places with more than one event to
@@ -409,5 +424,15 @@ Public Module PrepMapsChild
             End Sub
         t.Start()
         f.cmdClose.PerformClick()
+    End Sub
+
+    ''' <summary>Entry of the child process of the .ged-argument test: the program's window with its arguments; a start
+    ''' person is chosen and Start clicked, its question answered with Yes.</summary>
+    Public Sub GedArgRun()
+        Dim f As PrepMaps.FrmPrepMaps = PrepMaps.My.MyProject.Forms.FrmPrepMaps
+        f.Show()
+        Application.DoEvents()
+        f.txtIndi.Text = "@I3@"
+        Answer(Sub() f.cmdStart.PerformClick(), DialogResult.Yes)
     End Sub
 End Module

@@ -91,9 +91,9 @@ Public Module Dialogs
         Return sPath
     End Function
 
-    ''' <summary>A new empty folder under the temp folder (lower-case path: some programs lower-case paths).</summary>
+    ''' <summary>A new empty folder under the temp folder, its name with capitals as users' folders have.</summary>
     Public Function NewDir() As String
-        Dim d As String = Path.Combine(Path.GetTempPath(), "ofbtest", Guid.NewGuid().ToString("N")).ToLowerInvariant()
+        Dim d As String = Path.Combine(Path.GetTempPath(), "OfbTest", "Daten" & Guid.NewGuid().ToString("N").ToUpperInvariant())
         Directory.CreateDirectory(d)
         Return d
     End Function
