@@ -68,7 +68,7 @@ Partial Public Class FrmAddIndiTags
         boStT = False
         boStN = False
         boStO = False
-        If sArg2.EndsWith(".ini") AndAlso File.Exists(sArg2) Then
+        If sArg2.ToLower.EndsWith(".ini") AndAlso File.Exists(sArg2) Then
             sIniFile = sArg2
         End If
         ' The form is reset first, so the Pink markers and an empty new-file label are in place
