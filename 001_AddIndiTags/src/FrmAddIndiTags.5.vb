@@ -111,7 +111,7 @@ Partial Public Class FrmAddIndiTags
                     oFiLog.WriteLine(vbCrLf + "##########")
                     oFiLog.WriteLine(vbCrLf + {"Folgende Zeilen der Standard Tag Referenzdatei sind fehlerhaft:", "Following lines of the Standard Tag reference file are incorrect:"}(iZei) + vbCrLf + "-".PadRight(65, "-"c))
                     For i = 0 To aStdTagErr.Count - 1
-                        oFiLog.WriteLine(CStr(i.ToString.PadLeft(5) + ": ") + CStr(aStdTagErr.Item(i)))
+                        oFiLog.WriteLine(CStr((i + 1).ToString.PadLeft(5) + ": ") + CStr(aStdTagErr.Item(i)))
                     Next
                 End If
 
