@@ -95,6 +95,7 @@ Public Class FrmFind3Gen
 
 
     Private boGedErr As Boolean
+    Private boRun As Boolean
     Private boGov As Boolean
     Private sSelPlac As String
 
@@ -284,7 +285,7 @@ Public Class FrmFind3Gen
 
         If fileLade.ShowDialog() = Windows.Forms.DialogResult.OK Then
             txtGedDatei.Text = fileLade.FileName
-            txtGedDatei.BackColor = SystemColors.Control
+            txtGedDatei.BackColor = If(IsGedFolderOk(), SystemColors.Control, Color.Pink)
             GedFileInit()
         Else
             WriteTss(lMb(3))
@@ -350,6 +351,7 @@ Public Class FrmFind3Gen
             sTxt = lMb(16)
         Else
             If Not File.Exists(txtGedDatei.Text) Then sTxt = lMb(17)
+            If sTxt = "" AndAlso Not IsGedFolderOk() Then sTxt = lMb(5)
         End If
         WriteTss(sTxt)
         txtGedDatei.BackColor = IIf(sTxt.Length > 0, Color.Pink, SystemColors.Control)
@@ -389,6 +391,7 @@ Public Class FrmFind3Gen
 
 
     Private Sub CmdStart_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdStart.Click
+        If boRun Then Return
         WriteTss("")
         If IsReady4Start() Then
             ' The conversion runs before the header check, which may still set boUtf8 to True.
@@ -404,7 +407,12 @@ Public Class FrmFind3Gen
                 WriteTss(lMs(1))
                 Return
             End If
-            ReadAndProcess()
+            boRun = True
+            Try
+                ReadAndProcess()
+            Finally
+                boRun = False
+            End Try
         Else
             WriteTss(lMb(15))
         End If
@@ -460,13 +468,14 @@ Public Class FrmFind3Gen
     Private Function IsGedFolderOk() As Boolean
         Dim boOk As Boolean = True
 
-        ' Paths under program folders, ending in \Desktop\ or \Windows\, or equal to the program
-        ' folder are refused.
+        ' Files under program folders, or whose folder ends in \Desktop\ or \Windows\ or equals
+        ' the program folder, are refused.
+        Dim sDir As String = txtGedDatei.Text.Substring(0, txtGedDatei.Text.LastIndexOf("\") + 1)
         If txtGedDatei.Text.IndexOf("\Programme\") > -1 _
             OrElse txtGedDatei.Text.IndexOf("\Program Files\") > -1 _
-            OrElse txtGedDatei.Text.EndsWith("\Desktop\") _
-            OrElse txtGedDatei.Text.EndsWith("\Windows\") _
-            OrElse txtGedDatei.Text = sAppDir & "\" Then
+            OrElse sDir.EndsWith("\Desktop\") _
+            OrElse sDir.EndsWith("\Windows\") _
+            OrElse sDir = sAppDir & "\" Then
             boOk = False
         End If
 

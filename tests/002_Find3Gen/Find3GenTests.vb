@@ -164,6 +164,18 @@ Public Class Find3GenTests
         Assert.False(f.cmdStart.Enabled)
     End Sub
 
+    ' A GEDCOM file right on the Desktop is refused, also after the place is typed.
+    <Fact>
+    Public Sub ChooseGedcom_OnTheDesktopIsRefused()
+        WriteGroupsGed()
+        Directory.CreateDirectory(Path.Combine(sDir, "Desktop"))
+        File.Copy(sGed, Path.Combine(sDir, "Desktop", "familie.ged"))
+        Start(sDir & "\Desktop\familie.ged¤¤¤100¤125")
+        f.txtPlac.Text = "Musterdorf"
+        Assert.Empty(Run(DialogResult.Yes))
+        Assert.Equal("Pink", f.txtGedDatei.BackColor.Name)
+    End Sub
+
     <Fact>
     Public Sub Settings_LoadedAtStart_SavedAsCloseSavesThem()
         WriteGroupsGed()
