@@ -20,7 +20,7 @@ Partial Public Class frmGedShow
             If sArgs(i).ToLower.EndsWith(".ged" & ChrW(34)) Then
                 sGedFile = sArgs(i).Trim(" ").Trim(ChrW(34))
             ElseIf sArgs(i).EndsWith("\" & ChrW(34)) Then
-                sArgs(i).Trim(" ").Trim(ChrW(34)).Trim("\")
+                sAppDir = sArgs(i).Trim(" ").Trim(ChrW(34)).Trim("\")
             Else
                 ' Arguments that are neither a file nor a folder are concatenated without
                 ' separators.
