@@ -251,6 +251,7 @@ Partial Public Class frmGedShow
   Private Sub ChkNameAdd_CheckedChanged(sender As Object, e As EventArgs) Handles chkNameAdd.CheckedChanged
 
     chkTimeAdd.Enabled = chkNameAdd.Checked
+    chkTimeDate.Enabled = chkTimeAdd.Checked AndAlso chkTimeAdd.Enabled
 
   End Sub
 
