@@ -308,9 +308,13 @@ Partial Public Class frmGedShow
             'Draw the background of the ListBox control for each item.
             'Create a square filled with the color to draw and a black border.
             Dim r As New Rectangle(e.Bounds.Left + 1, e.Bounds.Top + 1, e.Bounds.Height - 2, e.Bounds.Height - 2)
-            e.Graphics.FillRectangle(New SolidBrush(itemColor), r)
+            Using brFill As New SolidBrush(itemColor)
+                e.Graphics.FillRectangle(brFill, r)
+            End Using
             e.Graphics.DrawRectangle(Pens.Black, r)
-            e.Graphics.DrawString(itemColor.Name, Font, New SolidBrush(ForeColor), r.Width + 4, e.Bounds.Top)
+            Using brText As New SolidBrush(ForeColor)
+                e.Graphics.DrawString(itemColor.Name, Font, brText, r.Width + 4, e.Bounds.Top)
+            End Using
         End If
         If (e.State And DrawItemState.Focus) = DrawItemState.Focus Then e.DrawFocusRectangle()
     End Sub
