@@ -217,6 +217,12 @@ Partial Public Class FrmGovCheck
                 boNoFound = True
             End If
         Catch ex As Exception
+            lstAus.Enabled = True
+            WriteTss(
+                "!" & lMs(21) & IIf(chkTsv.Checked, "tsv-Datei ", "") & "- Zeile " & idx & " -> " & iAnzTsv & " - " & Build1Ort(sDatTsv(0, idx - 1)) & " - " & ex.Message)
+            Application.DoEvents()
+            aNoFound.Add(Build1Ort(sDatTsv(0, idx - 1)))
+            boNoFound = True
         End Try
         ' The buttons are re-enabled even after an exception in the search.
         cmdCopy.Enabled = True

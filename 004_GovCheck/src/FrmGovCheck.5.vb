@@ -141,6 +141,11 @@ Partial Public Class FrmGovCheck
                 boNoFound = True
             End If
         Catch Ex As Exception
+            lstAus.Enabled = True
+            WriteTss("!" & lMs(24) & IIf(chkTsv.Checked, "tsv-Datei ", "") & "- Zeile " & CStr(idx) & " -> " & CStr(iAnzTsv) & " - " & CStr(Build1Ort(sDatTsv(0, idx - 1))) & " - " & Ex.Message)
+            Application.DoEvents()
+            aNoFound.Add(Build1Ort(sDatTsv(0, idx - 1)) & ", " & CStr(sDatTsv(1, idx - 1)) & ", " & CStr(sDatTsv(2, idx - 1)))
+            boNoFound = True
         End Try
         cmdCopy.Enabled = True
         cmdNext.Enabled = True
