@@ -96,7 +96,6 @@ Partial Public Class FrmGovCheck
                 Case 4
                     txtTsvDateiOrt.BackColor = Color.Pink
             End Select
-            txtTsvDateiAbg.BackColor = Color.Pink
         End If
     End Sub
 
@@ -420,7 +419,7 @@ Partial Public Class FrmGovCheck
         iAktTsv = 1
         cmdPrev.Enabled = (iAktTsv > 1)
         If chkTsv.Checked Then
-            GetGovPosition(iAktTsv)
+            If iAnzTsv > 0 Then GetGovPosition(iAktTsv)
         Else
             iAnzTsv = 1
             ' The single manual position is shaped like one TSV record, with "--" as its label, so
@@ -462,7 +461,7 @@ Partial Public Class FrmGovCheck
         If chkTsv.Checked Then
             ' Only the text before the first comma is searched. For example, "Berlin, Brandenburg"
             ' is looked up as "Berlin".
-            GetGovOrte(Build1Ort(sDatTsv(0, 0)), iAktTsv)
+            If iAnzTsv > 0 Then GetGovOrte(Build1Ort(sDatTsv(0, 0)), iAktTsv)
         Else
             iAnzTsv = 1
             ReDim sDatTsv(0, 0)

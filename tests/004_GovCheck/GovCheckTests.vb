@@ -233,6 +233,20 @@ Public Class GovCheckTests
                       "Neustadt, Sachsen	NEUSTAJO61XE	Neustadt (deu)	51.3	13.2"}, Lines(Path.Combine(sDir, "GovCheck-Ort_new.tsv")))
     End Sub
 
+    ' A TSV file that holds only its header lists nothing, for a position as for a place.
+    <Fact>
+    Public Sub J3J4_TsvFileWithOnlyItsHeaderListsNothing()
+        Dim f As FrmGovCheck = Open()
+        f.chkTsv.Checked = True
+        f.rdbPos.Checked = True
+        f.txtTsvDateiPos.Text = Tsv("pos.tsv", "Pos Benennung" & vbTab & "Lati" & vbTab & "Long")
+        Click(f.cmdStart)
+        f.rdbOrt.Checked = True
+        f.txtTsvDateiOrt.Text = Tsv("ort.tsv", "Ort Benennung")
+        Click(f.cmdStart)
+        Assert.Equal(0, f.lstAus.Items.Count)
+    End Sub
+
     <Fact>
     Public Sub J3_TypedPositionWithoutTsvFileIsSavedInTheFallbackFolder()
         Dim sCwd As String = Environment.CurrentDirectory
