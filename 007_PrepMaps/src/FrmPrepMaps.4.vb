@@ -15,6 +15,8 @@ Partial Public Class FrmPrepMaps
 
     Private Const iDaysSave As Integer = 360                ' Zeitdifferenz Letzte Datei-Speicherung
 
+    Private boMmsdWritten As Boolean = False                ' Letzte Datei-Speicherung erfolgreich
+
 #Region "Config-Arrays"
     '        Config-Arrays:
 #End Region '    Config-Arrays
@@ -116,8 +118,8 @@ Partial Public Class FrmPrepMaps
     End Sub
 
     Private Sub CmdMmsdLade_Click(sender As Object, e As EventArgs) Handles cmdMmsdLade.Click
+        Check4SaveMmsd()
         If cmbMmsdDatei.Text.Length > 0 Then
-            Check4SaveMmsd()
             fileLade.FileName = cmbMmsdDatei.Text
             fileLade.InitialDirectory = Path.GetDirectoryName(cmbMmsdDatei.Text)
         Else
@@ -165,6 +167,7 @@ Partial Public Class FrmPrepMaps
         If sLine Is Nothing Then
             MessageBox.Show(Base.InsDat(lMb(52), "mmsd", "", "", ""), Base.InsDat(lMb(51), "mmsd", "", "", ""), MessageBoxButtons.OK, MessageBoxIcon.Hand)
             oFiR.Close()
+            If sMmsdFileLoaded = fina Then sMmsdFileLoaded = ""
             Return
         End If
         sKey = sLine.Substring(1 + sLine.LastIndexOf(" "))
@@ -183,23 +186,27 @@ Partial Public Class FrmPrepMaps
             Dim result As DialogResult = MessageBox.Show(Base.InsDat(lMb(59), cmbMmsdDatei.Text, sKey, "mmsd", ""), Base.InsDat(lMb(53), "mmsd", "", "", ""), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
             If result = DialogResult.No Then
                 oFiR.Close()
+                If sMmsdFileLoaded = fina Then sMmsdFileLoaded = ""
                 WriteTss(lMb(3))
                 Return
             End If
         End If
         ' The first line is read again by this loop. A header written by WriteMmsdData starts with
         ' "//" and is skipped.
-        Do While sLine IsNot Nothing
-            ' Blank lines and "//" comments are skipped. TransData ignores unknown keys.
-            If sLine.Length > 0 AndAlso Not sLine.StartsWith("//") Then
-                sKey = ""
-                sVal = ""
-                Base.SplitNameText(sKey, sVal, sLine, "="c)
-                TransData(sKey, sVal)
-            End If
-            sLine = oFiR.ReadLine()
-        Loop
-        oFiR.Close()
+        Try
+            Do While sLine IsNot Nothing
+                ' Blank lines and "//" comments are skipped. TransData ignores unknown keys.
+                If sLine.Length > 0 AndAlso Not sLine.StartsWith("//") Then
+                    sKey = ""
+                    sVal = ""
+                    Base.SplitNameText(sKey, sVal, sLine, "="c)
+                    TransData(sKey, sVal)
+                End If
+                sLine = oFiR.ReadLine()
+            Loop
+        Finally
+            oFiR.Close()
+        End Try
         CheckGedFileExists()
         CheckOfbOutFolderExists()
         SetDbColors()
@@ -275,6 +282,10 @@ Partial Public Class FrmPrepMaps
                 ' list needs the new path.
                 sMmsdFileLoaded = fileSave.FileName
                 WriteMmsdData(fileSave.FileName)
+                If Not boMmsdWritten Then
+                    sMmsdFileLoaded = sOldFile
+                    Return
+                End If
                 ' The saved state becomes the new baseline for Check4SaveMmsd.
                 TransMaskMmsdData(MskOld)
                 ' Cleared so the combo update does not reload the file just written.
@@ -295,18 +306,21 @@ Partial Public Class FrmPrepMaps
 
     Public Sub WriteMmsdData(fina As String)
         TransMaskMmsdData(MskNew)
+        boMmsdWritten = False
         Try
-            Dim oFiW As New StreamWriter(fina, False, Encoding.Default)
-            ' This line must start with "//" and end with the version, because ReadMmsdData skips
-            ' comment lines and compares that last word.
-            oFiW.WriteLine("// PrepMaps Definition, Version " & PgmVers)
-            ' Takes the title after the first "-  ", so "PrepMaps  -  X" yields " X".
-            oFiW.WriteLine("// " & lMb(27) & Text.Substring(2 + Text.IndexOf("-  ")))
-            oFiW.WriteLine("// " & Base.InsDat(lMb(37), sPgmName, "", "", ""))
-            For bI As Byte = 0 To CByte(MskNew.Length - 1)
-                oFiW.WriteLine(MskNew(bI))
-            Next
-            oFiW.Close()
+            Using oFiW As New StreamWriter(fina, False, Encoding.Default)
+                ' This line must start with "//" and end with the version, because ReadMmsdData skips
+                ' comment lines and compares that last word.
+                oFiW.WriteLine("// PrepMaps Definition, Version " & PgmVers)
+                ' Takes the title after the first "-  ", so "PrepMaps  -  X" yields " X".
+                oFiW.WriteLine("// " & lMb(27) & Text.Substring(2 + Text.IndexOf("-  ")))
+                oFiW.WriteLine("// " & Base.InsDat(lMb(37), sPgmName, "", "", ""))
+                For bI As Byte = 0 To CByte(MskNew.Length - 1)
+                    oFiW.WriteLine(MskNew(bI))
+                Next
+                oFiW.Close()
+            End Using
+            boMmsdWritten = True
             WriteTss(lMb(55))
         Catch ex As Exception
             WriteTss(lMb(56))
