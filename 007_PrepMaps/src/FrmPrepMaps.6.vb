@@ -39,8 +39,8 @@ Partial Public Class FrmPrepMaps
                 boLa = True
             End Try
 
-            If (iLat > IIf(cTyp = "A", 90, 180) OrElse boLa) AndAlso chkLogLaLo.Checked Then ' 90 or 180 degrees North / East (Latitude / Longitude) is max.
-                aErrL.Add(iLin.ToString.PadLeft(7) + ": " + xRef + " -> " + sTxt + lMs(8) + lMs(9))
+            If iLat > IIf(cTyp = "A", 90, 180) OrElse boLa Then                 ' 90 or 180 degrees North / East (Latitude / Longitude) is max.
+                If chkLogLaLo.Checked Then aErrL.Add(iLin.ToString.PadLeft(7) + ": " + xRef + " -> " + sTxt + lMs(8) + lMs(9))
                 sDat = ""                                                       ' Latitude / Longitude ERROR
             End If
         End If

@@ -340,6 +340,14 @@ Public Class PrepMapsTests
         Assert.Equal({"°North and °East|Köln|50.9375|6.9603|" & GovOsmDe & "|""Müller, 1850, 1x ""|1||"}, Tsv("ov-de").Skip(1).ToArray)
     End Sub
 
+    ' Rule: a latitude beyond 90° is no map position, also while the LATI/LONG error log (LogOpt, second digit) is off.
+    <Fact>
+    Public Sub Coordinates_OutOfRangeLatitudeIsNoPosition()
+        WriteLines(sGed, GedLines.Select(Function(s) If(s = "4 LATI N50.7753", "4 LATI N95.7753", s)))
+        RunStart()
+        Assert.DoesNotContain(Tsv("ov-de"), Function(s) s.Contains("95.7753"))
+    End Sub
+
     ' Rule: no map file without people to map: a group with nobody born there in those years stops after the search;
     ' a start person without coordinates (and no mapped ancestors) gets no ancestor files, but the descendant pass runs.
     <Fact>
