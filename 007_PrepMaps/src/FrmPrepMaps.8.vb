@@ -419,6 +419,7 @@ Partial Public Class FrmPrepMaps
                                 End If
                             Else
                                 MessageBox.Show(lMs(42), lMl(15), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                                oFiR.Close()
                                 Exit Sub
                             End If
                         End If ' korrektes Endezeichen
