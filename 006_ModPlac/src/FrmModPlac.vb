@@ -198,7 +198,7 @@ Public Class FrmModPlac
         sFiCsv = ""
 
         ' A command-line ini file replaces the default only when it exists.
-        If sIniParam.EndsWith(".ini") AndAlso IO.File.Exists(sIniParam) Then
+        If sIniParam.ToLower.EndsWith(".ini") AndAlso IO.File.Exists(sIniParam) Then
             sIniFile = sIniParam
         End If
 

@@ -90,12 +90,12 @@ Partial Public Class FrmPrepMaps
 
         CheckAutNr2Plac()
 
-        If sFileDat.EndsWith(".mmsd") AndAlso IO.File.Exists(sFileDat) Then
+        If sFileDat.ToLower.EndsWith(".mmsd") AndAlso IO.File.Exists(sFileDat) Then
             sFileOpen = sFileDat
         End If
 
         ' Without a usable .mmsd argument, the first recent-file entry is opened.
-        If sFileOpen.EndsWith(".mmsd") AndAlso IO.File.Exists(sFileOpen) Then
+        If sFileOpen.ToLower.EndsWith(".mmsd") AndAlso IO.File.Exists(sFileOpen) Then
             'Nothing to do
         Else
             If cmbMmsdDatei.Items.Count > 0 Then
