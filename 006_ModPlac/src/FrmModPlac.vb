@@ -696,11 +696,12 @@ Public Class FrmModPlac
 
         Dim boTrue As Boolean = True
         ' es gibt Leute, die wollen aus Programm(e) / Program Files arbeiten ...
+        Dim sDir As String = txtGedDatei.Text.Substring(0, txtGedDatei.Text.LastIndexOf("\") + 1)
         If txtGedDatei.Text.IndexOf("\Programme\") > -1 OrElse
             txtGedDatei.Text.IndexOf("\Program Files\") > -1 OrElse
-            txtGedDatei.Text.EndsWith("\Desktop\") OrElse
-            txtGedDatei.Text.EndsWith("\Windows\") OrElse
-            txtGedDatei.Text = sAppDir & "\" Then
+            sDir.EndsWith("\Desktop\") OrElse
+            sDir.EndsWith("\Windows\") OrElse
+            sDir = sAppDir & "\" Then
             boTrue = False
         End If
         Return boTrue

@@ -631,7 +631,7 @@ Partial Public Class FrmPrepMaps
         fileLade.Filter = lFd(0)
         If fileLade.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             txtGedDatei.Text = fileLade.FileName
-            txtGedDatei.BackColor = SystemColors.Control
+            txtGedDatei.BackColor = If(IsGedFolderOk(), SystemColors.Control, Color.Pink)
             Call GedFileInit()
         Else
             Call WriteTss(lMb(3))

@@ -42,6 +42,8 @@ Partial Public Class FrmPrepMaps
             sMsg = lMb(5)
         ElseIf Not File.Exists(txtGedDatei.Text) Then
             sMsg = lMb(4)
+        ElseIf Not IsGedFolderOk() Then
+            sMsg = lMb(21)
         End If
         WriteTss(sMsg)
         txtGedDatei.BackColor = CType(IIf(sMsg.Length > 0, Color.Pink, SystemColors.Control), Color)

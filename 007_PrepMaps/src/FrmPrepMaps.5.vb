@@ -229,12 +229,13 @@ Mark_End:
     Private Function IsGedFolderOk() As Boolean
         Dim bRet As Boolean = True
         ' Paths are compared case-sensitively as typed. The Desktop, Windows and
-        ' application-folder checks only match text ending in a backslash.
+        ' application-folder checks match the folder that holds the file.
+        Dim sDir As String = txtGedDatei.Text.Substring(0, txtGedDatei.Text.LastIndexOf("\") + 1)
         If txtGedDatei.Text.IndexOf("\Programme\") > -1 OrElse
            txtGedDatei.Text.IndexOf("\Program Files\") > -1 OrElse
-           txtGedDatei.Text.EndsWith("\Desktop\") OrElse
-           txtGedDatei.Text.EndsWith("\Windows\") OrElse
-           txtGedDatei.Text = sAppDir & "\" Then
+           sDir.EndsWith("\Desktop\") OrElse
+           sDir.EndsWith("\Windows\") OrElse
+           sDir = sAppDir & "\" Then
             bRet = False
         End If
         Return bRet
