@@ -46,8 +46,12 @@ Public Class frmShowRec
         e.DrawBackground()
         If e.Index > -1 Then
             ' aColB and aColS need one entry per item, or this indexing goes out of range.
-            e.Graphics.FillRectangle(New SolidBrush(cColB(aColB(e.Index))), e.Bounds)
-            e.Graphics.DrawString(lstShow.Items(e.Index).ToString, e.Font, New SolidBrush(cColF(aColS(e.Index))), e.Bounds)
+            Using brFill As New SolidBrush(cColB(aColB(e.Index)))
+                e.Graphics.FillRectangle(brFill, e.Bounds)
+            End Using
+            Using brText As New SolidBrush(cColF(aColS(e.Index)))
+                e.Graphics.DrawString(lstShow.Items(e.Index).ToString, e.Font, brText, e.Bounds)
+            End Using
         End If
     End Sub
 
