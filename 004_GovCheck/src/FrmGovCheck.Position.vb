@@ -7,8 +7,8 @@ Partial Public Class FrmGovCheck
     '----------------------
     ' Index TSV
     ' 0 Stanni-ID
-    ' 1 Stanni-Länge
-    ' 2 Stanni-Breite
+    ' 1 Stanni-Breite
+    ' 2 Stanni-Länge
     ' 3 ZI-ID
     ' 4 Quelle
     ' 5 Anmerkung

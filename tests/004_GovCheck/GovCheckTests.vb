@@ -62,7 +62,7 @@ Public Class GovCheckTests
         Return sSeen
     End Function
 
-    ' ===== Start (issue 3) =====
+    ' ===== Start =====
 
     <Fact>
     Public Sub Start_MainWindowOpensWithItsTexts()
