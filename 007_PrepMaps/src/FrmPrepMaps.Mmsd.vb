@@ -15,8 +15,6 @@ Partial Public Class FrmPrepMaps
 
     Private Const iDaysSave As Integer = 360                ' Zeitdifferenz Letzte Datei-Speicherung
 
-    Private boMmsdWritten As Boolean = False                ' Letzte Datei-Speicherung erfolgreich
-
 #Region "Config-Arrays"
     '        Config-Arrays:
 #End Region '    Config-Arrays
@@ -283,8 +281,7 @@ Partial Public Class FrmPrepMaps
                 ' Set before writing; the comparison with sOldFile then tells whether the combo
                 ' list needs the new path.
                 sMmsdFileLoaded = fileSave.FileName
-                WriteMmsdData(fileSave.FileName)
-                If Not boMmsdWritten Then
+                If Not WriteMmsdData(fileSave.FileName) Then
                     sMmsdFileLoaded = sOldFile
                     Return
                 End If
@@ -306,9 +303,9 @@ Partial Public Class FrmPrepMaps
         End Try
     End Sub
 
-    Public Sub WriteMmsdData(fina As String)
+    ''' <summary>Returns False when the file could not be written; the error has been shown then.</summary>
+    Public Function WriteMmsdData(fina As String) As Boolean
         TransMaskMmsdData(MskNew)
-        boMmsdWritten = False
         Try
             Using oFiW As New StreamWriter(fina, False, Encoding.Default)
                 ' This line must start with "//" and end with the version, because ReadMmsdData skips
@@ -320,15 +317,15 @@ Partial Public Class FrmPrepMaps
                 For bI As Byte = 0 To CByte(MskNew.Length - 1)
                     oFiW.WriteLine(MskNew(bI))
                 Next
-                oFiW.Close()
             End Using
-            boMmsdWritten = True
             WriteTss(lMb(55))
+            Return True
         Catch ex As Exception
             WriteTss(lMb(56))
             MessageBox.Show(Base.InsDat(lMb(1), "WriteMmsdData", "StreamWriter", "", "") & ex.Message, lMb(2), MessageBoxButtons.OK, MessageBoxIcon.Hand)
+            Return False
         End Try
-    End Sub
+    End Function
 
     Public Sub Check4SaveMmsd()
         Dim bI As Byte
