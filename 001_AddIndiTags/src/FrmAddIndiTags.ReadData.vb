@@ -42,6 +42,7 @@ Partial Public Class FrmAddIndiTags
         Dim iAnz As Integer = 0
         Dim sFile As String = System.IO.Path.GetFileName(sRefFiNaS)
         Convert2New = True
+        Dim oFiN As StreamWriter = Nothing
         Try
             oFiR.Close()
             System.IO.File.Copy(sRefFiNaS, sRefFiNaS & ".old", True)
@@ -53,7 +54,7 @@ Partial Public Class FrmAddIndiTags
             oFiLog.WriteLine(vbCrLf & sOld)
             WriteTss("$" & sOld)
 
-            Dim oFiN As StreamWriter = Base.FileOpen4Write(sRefFiNaS & ".tmp", True)
+            oFiN = Base.FileOpen4Write(sRefFiNaS & ".tmp", True)
             Dim sING() As String
             sTxt = oFiR.ReadLine()
 
@@ -86,6 +87,7 @@ Partial Public Class FrmAddIndiTags
                         WriteTss(lMb(3))
                         MessageBox.Show(Base.InsDat(lMs(3), sRefFiNaS, "", "", "") & iAnz + 1, lMb(2),
                                     MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        oFiN.Close()
                         Convert2New = False
                         Exit Function
                     End If
@@ -94,6 +96,7 @@ Partial Public Class FrmAddIndiTags
                         WriteTss(lMb(3))
                         MessageBox.Show(Base.InsDat(lMs(5), sRefFiNaS, "", "", "") & iAnz + 1, lMb(2),
                                     MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        oFiN.Close()
                         Convert2New = False
                         Exit Function
                     End If
@@ -118,6 +121,8 @@ Partial Public Class FrmAddIndiTags
         Catch ex As Exception
             MessageBox.Show(Base.InsDat(lMs(10), CStr(iAnz + 1), "", "", "") & ex.ToString(), lMb(0),
                                     MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            If oFiN IsNot Nothing Then oFiN.Close()
+            Convert2New = False
         End Try
         oFiR.Close()
         ' Later reading goes through oFiR, so it is reopened on the converted file.
@@ -402,6 +407,7 @@ LblCsv:
                     WriteOutLT(lMb(25))
                     oFiR.Close()
                     oFiLog.Close()
+                    If boCsv Then oFiCsv.Close()
                     boGedOk = False
                     Exit Sub
                 End If
@@ -426,6 +432,7 @@ LblCsv:
                             oFiR.Close()
                             oFiW.Close()
                             oFiLog.Close()
+                            If boCsv Then oFiCsv.Close()
                             boGedOk = False
                             Exit Sub
                         End If
@@ -435,6 +442,11 @@ LblCsv:
                         If sTxt.IndexOf("¤") > -1 Then
                             WriteTss(lMb(3))
                             MessageBox.Show(lMb(22), lMb(2), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                            oFiR.Close()
+                            oFiW.Close()
+                            oFiLog.Close()
+                            If boCsv Then oFiCsv.Close()
+                            boGedOk = False
                             Exit Sub
                         End If
 

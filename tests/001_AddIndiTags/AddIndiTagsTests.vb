@@ -32,6 +32,11 @@ Namespace Ait001
                 Assert.Contains("Modifications:", File.ReadAllText(d & "/fam_adt_en.log"))
                 Assert.Equal({"INDI Id,NAME,BIRT.DATE", "I1,Hans /Meier/,FROM 1850 TO 1860", "I2,Anna /Müller/,"}, File.ReadAllLines(d & "/fam_adt.csv"))
                 Assert.Contains("Strukturen geändert: 4,  Ref-Einträge nicht verwendet: 0", f.tssLabel.Text)
+
+                ' a "¤" in the GEDCOM stops the run; the files written so far are closed, the CSV keeps its lines
+                File.WriteAllText(sGed, File.ReadAllText(sGed).Replace("Anna /Müller/", "Anna /Mü¤ller/"))
+                Assert.Single(Answer(Sub() Click(f.cmdStart)))
+                Assert.Equal({"INDI Id,NAME,BIRT.DATE", "I1,Hans /Meier/,FROM 1850 TO 1860"}, File.ReadAllLines(d & "/fam_adt.csv"))
             Finally
                 f.Close()
             End Try
@@ -107,6 +112,15 @@ Namespace Ait001
                 Dim sLog As String = File.ReadAllText(d & "/fam_adt.log")
                 Assert.Contains("1 Zeilen mit 1 Einträge in Standard Tag Referenzdatei gefunden", sLog)
                 Assert.DoesNotContain("1INDI@", sLog)
+
+                ' a row with fewer than seven columns stops the conversion: the table stays as it was and no output is written
+                Dim sShort() As String = {sOld(0), "@I1@" & vbTab & "Hans /Meier/" & vbTab & "x"}
+                Tsv(sRef, sShort)
+                seen = Answer(Sub() Click(f.cmdStart), DialogResult.Yes)
+                Assert.Equal(2, seen.Count)
+                Assert.Equal(sShort, File.ReadAllLines(sRef))
+                Assert.False(File.Exists(d & "/fam_adt.ged"))
+                Assert.False(File.Exists(sRef & ".tmp"))
             Finally
                 f.Close()
             End Try
