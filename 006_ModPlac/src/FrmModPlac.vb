@@ -740,6 +740,9 @@ Public Class FrmModPlac
 
         For i = 0 To xMax
             boRefUse(i) = False
+            For j As Integer = 0 To 5
+                sRef(j, i) = ""
+            Next
         Next
 
         oFiR = Base.FileOpen4Read(sRefFiNaP, True)
@@ -777,12 +780,12 @@ Public Class FrmModPlac
 
                     sFld = sBufR.Split(vbTab)
 
-                    ' Rows with an empty column 2 are kept out of sPlacOri. They need at least six
-                    ' fields, because column 6 is shown in the skip list.
-                    If sFld(1) = "" Then
+                    ' Rows with an empty or missing column 2 are kept out of sPlacOri. Column 6 is
+                    ' shown in the skip list; a row without it shows an empty text.
+                    If sFld.Length < 2 OrElse sFld(1) = "" Then
                         iOth(1) += 1
                         aPlacSkipRef.Add(sFld(0))
-                        aPlacSkipZei.Add((iCnt + 1).ToString & "¤" & sFld(5))
+                        aPlacSkipZei.Add((iCnt + 1).ToString & "¤" & If(sFld.Length > 5, sFld(5), ""))
 
                     Else
                         sPlacOri(iCnt) = sFld(0)
@@ -899,6 +902,7 @@ Public Class FrmModPlac
                     Call WriteOutLT(lMb(25))
                     Call oFiR.Close()
                     Call oFiLog.Close()
+                    If boCsv Then Call oFiCsv.Close()
                     boGedOk = False
                     Exit Sub
                 End If
@@ -930,12 +934,17 @@ Public Class FrmModPlac
                         Call oFiR.Close()
                         Call oFiW.Close()
                         Call oFiLog.Close()
+                        If boCsv Then Call oFiCsv.Close()
                         boGedOk = False
                         Exit Sub
                     ElseIf -1 < sBufR.IndexOf("¤") Then
                         Call WriteTss(lMb(3))
                         MessageBox.Show(lMb(22), lMb(2), MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Call oFiR.Close()
+                        Call oFiW.Close()
+                        Call oFiLog.Close()
+                        If boCsv Then Call oFiCsv.Close()
+                        boGedOk = False
                         Exit Sub
                     ElseIf sBufR.StartsWith("0") Then
                         ' For "0 @I12@ INDI", "@ " is at index 6 and xRef becomes "@I12@"

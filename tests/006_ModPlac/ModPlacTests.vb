@@ -77,6 +77,12 @@ Public Class ModPlacTests
             Assert.Contains("Following lines of the PLAC reference file were not used:", sEn)
             Assert.Equal({"INDI Id,NAME,BIRT.DATE", "I1,Hans /Muster/,FROM 1800 TO 1810", "I2,Anna /Beispiel/,"},
                          File.ReadAllLines(Path.Combine(sDir, "tree_mpl.csv")))
+
+            ' Table rows may end after column 2, or hold the place alone (then it is skipped).
+            WriteLines(Path.Combine(sDir, "plac.txt"), {RefHead, "Berlin" & vbTab & "Berlin, Brandenburg", "Hamburg"})
+            f.cmdStart.PerformClick()
+            Assert.Contains("2 PLAC Berlin, Brandenburg", File.ReadAllLines(Path.Combine(sDir, "tree_mpl.ged")))
+            Assert.Contains("     3: Hamburg - """"  -> @I1@", File.ReadAllText(Path.Combine(sDir, "tree_mpl-de.log")))
         Finally
             f.Close()
         End Try
@@ -190,7 +196,8 @@ Public Class ModPlacTests
         Assert.False(File.Exists(Path.Combine(sDir, "tree_mpl-en.log")))
     End Sub
 
-    ' Error paths: a GED that does not declare UTF-8, a table whose header is not the 7-column header of the language file.
+    ' Error paths: a GED that does not declare UTF-8, a table whose header is not the 7-column header of the language file,
+    ' a "¤" in the GED.
     <Fact>
     Public Sub Refused_NotUtf8_WrongHeader()
         Dim sDir As String = "", sCfg As String = ""
@@ -211,6 +218,12 @@ Public Class ModPlacTests
             Assert.Contains("Falsche Spaltenzahl: 6 statt 7 Spalten", sSeen(0))
             Assert.Contains("PLAC Referenzdatei fehlerhaft - keine Ergebnisdatei erstellt", File.ReadAllText(Path.Combine(sDir, "tree_mpl-de.log")))
             Assert.False(File.Exists(Path.Combine(sDir, "tree_mpl.ged")))
+
+            ' The run stops at the "¤"; the files written so far are closed, the CSV keeps its lines.
+            PickFile(f.fileLade, Path.Combine(sDir, "plac.txt"), Sub() f.cmdRefLadeP.PerformClick())
+            WriteLines(sGed, GedLines.Select(Function(s) If(s = "2 PLAC Muenchen", "2 PLAC Mü¤nchen", s)))
+            Assert.Single(Answer(Sub() f.cmdStart.PerformClick()))
+            Assert.Equal({"INDI Id,NAME,BIRT.DATE", "I1,Hans /Muster/,FROM 1800 TO 1810"}, File.ReadAllLines(Path.Combine(sDir, "tree_mpl.csv")))
         Finally
             f.Close()
         End Try
